@@ -39,7 +39,7 @@ Private Sub InitializeComponent()
         Me.mnuGrigio = New System.Windows.Forms.ToolStripMenuItem()
         Me.WinFormResizer1 = New FengariSystem.Windows.Forms.WinFormResizer(Me.components)
         Me.LabelParola = New System.Windows.Forms.Label()
-        Me.CtrlEsattiErratiOrizzontale1 = New LibBririvex.ctrlEsattiErratiOrizzontale()
+        Me.CtrlEsattiErratiOrizzontale1 = New LibIvana.ctrlEsattiErratiOrizzontale()
         Me.CtrlDueSintesiAvanti1 = New libTastiere.CtrlDueSintesiAvanti()
         Me.ButtonModello = New System.Windows.Forms.Button()
         Me.MainMenu1.SuspendLayout()
@@ -172,7 +172,7 @@ Private Sub InitializeComponent()
         Me.CtrlDueSintesiAvanti1.TabIndex = 75
         Me.CtrlDueSintesiAvanti1.Testo1 = ""
         Me.CtrlDueSintesiAvanti1.Testo2 = ""
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MatriceMouse
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = True
         '
         'ButtonModello
@@ -220,7 +220,7 @@ Private Sub InitializeComponent()
     Friend WithEvents ApriFoglioOpenOfficeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SalvaPDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StampaSchedaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibBririvex.ctrlEsattiErratiOrizzontale
+    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibIvana.ctrlEsattiErratiOrizzontale
     Friend WithEvents CtrlDueSintesiAvanti1 As libTastiere.CtrlDueSintesiAvanti
     Friend WithEvents ButtonModello As System.Windows.Forms.Button
 End Class

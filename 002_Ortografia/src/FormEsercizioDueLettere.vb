@@ -1,4 +1,4 @@
-Imports LibBririvex
+Imports LibIvana
 
 Friend Class formEsercizioDueLettere
 
@@ -66,11 +66,11 @@ Friend Class formEsercizioDueLettere
             Case 0
                 Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MatriceMouse
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MatriceTastiera
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.TastieraScrittura
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
 
         Me.CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione

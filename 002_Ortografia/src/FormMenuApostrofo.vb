@@ -1,4 +1,4 @@
-Imports LibBririvex.clsColoriForm
+Imports LibIvana.clsColoriForm
 Friend Class FormMenuApostrofo
 
     ' Form: Menu degli esercizi sull'apostrofo

@@ -6,7 +6,7 @@ Friend Class FormMenuCQ
 
         g = e.Graphics
         ' MyBase.OnPaint is not called, so Paint event handlers on this form are not raised.
-        LibIvana.clsColoriForm.SfumaFormOrizzontale(Me, g, LibIvana.clsColoriForm.QualiColori.Rosa)
+        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.Rosa, Me, g)
     End Sub
 
     Private Sub mnuOpzioni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

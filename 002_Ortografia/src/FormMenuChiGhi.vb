@@ -1,4 +1,4 @@
-Imports LibBririvex
+Imports LibIvana
 
 Friend Class FormMenuChiGhi
 

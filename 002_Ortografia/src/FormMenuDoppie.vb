@@ -6,7 +6,7 @@ Friend Class FormMenuDoppie
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         ' Repaints the whole turquoise horizontal gradient on every paint, so the background
         ' follows the form when it is resized or maximized.
-        LibBririvex.clsColoriForm.SfumaFormOrizzontale(LibBririvex.clsColoriForm.QualiColori.Turchese, Me, e.Graphics)
+        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.Turchese, Me, e.Graphics)
     End Sub
 
     Private Sub mnuOpzioni_Click(sender As System.Object, e As System.EventArgs)

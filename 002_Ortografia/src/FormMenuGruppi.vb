@@ -1,7 +1,7 @@
 Class FormMenuGruppi
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' Paints the horizontal AzzurroCupo gradient on every repaint.
-        LibBririvex.clsColoriForm.SfumaFormOrizzontale(LibBririvex.clsColoriForm.QualiColori.AzzurroCupo, Me, e.Graphics)
+        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.AzzurroCupo, Me, e.Graphics)
     End Sub
 
 

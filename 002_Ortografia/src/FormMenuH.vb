@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 Imports System.Drawing
-Imports LibBririvex
+Imports LibIvana
 
 ''' <summary>
 ''' Menu for the H exercises: each handler sets QualeEsercizio, shows its target form and closes

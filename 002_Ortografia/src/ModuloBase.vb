@@ -12,7 +12,7 @@ Module ModuloBase
 #Region "Gestione Suoni"
 
     Public Sub InterrompiSuono()
-        Dim MiaClasse As New LibBririvex.clsSuoni
+        Dim MiaClasse As New LibIvana.clsSuoni
         MiaClasse.Stoppa()
 
     End Sub
@@ -23,7 +23,7 @@ Module ModuloBase
     ''' </summary>
     Public Sub SuonoSi()
         If My.Settings.SuoniRinforzo = False Then Exit Sub
-        Dim MiaClasse As New LibBririvex.clsSuoni
+        Dim MiaClasse As New LibIvana.clsSuoni
         MiaClasse.Stoppa()
         MiaClasse.FileName = My.Application.Info.DirectoryPath & "\suoni\SI.wav"
         MiaClasse.Play()
@@ -36,7 +36,7 @@ Module ModuloBase
     Public Sub SuonoNo()
 
         If My.Settings.SuoniRinforzo = False Then Exit Sub
-        Dim MiaClasse As New LibBririvex.clsSuoni
+        Dim MiaClasse As New LibIvana.clsSuoni
 
         MiaClasse.Stoppa()
         MiaClasse.FileName = My.Application.Info.DirectoryPath & "\suoni\no.wav"

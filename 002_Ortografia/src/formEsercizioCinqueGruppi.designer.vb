@@ -193,7 +193,7 @@ Partial Class formEsercizioCinqueGruppi
         Me.CtrlCinqueSintesiAvanti1.Testo3 = ""
         Me.CtrlCinqueSintesiAvanti1.Testo4 = ""
         Me.CtrlCinqueSintesiAvanti1.Testo5 = ""
-        Me.CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.ScansioneAutomaticaSemplice
+        Me.CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlCinqueSintesiAvanti1.UsaSintesiVocale = True
         '
         'ButtonModello

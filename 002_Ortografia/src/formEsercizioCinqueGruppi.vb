@@ -65,7 +65,7 @@ Class formEsercizioCinqueGruppi
 
         CtrlCinqueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This is the fallback when My.Settings.TipoInput is outside 0 to 3.
-        CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.PulsanteCliccato
+        CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.Mouse
 
         ' If CreaFont fails, the designer fonts stay in place.
         Try
@@ -81,13 +81,13 @@ Class formEsercizioCinqueGruppi
 
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.PulsanteCliccato
+                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.ScansioneAutomaticaSemplice
+                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.ScansioneAutomatica2Pulsanti
+                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.Manuale
+                CtrlCinqueSintesiAvanti1.TipoInput = libTastiere.CtrlCinqueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
 
         CtrlCinqueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione

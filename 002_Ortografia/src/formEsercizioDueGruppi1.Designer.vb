@@ -190,7 +190,7 @@ Partial Class formEsercizioDueGruppi1
         Me.CtrlDueSintesiAvanti1.TabIndex = 76
         Me.CtrlDueSintesiAvanti1.Testo1 = ""
         Me.CtrlDueSintesiAvanti1.Testo2 = ""
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DueTasti
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = True
         '
         'ButtonModello

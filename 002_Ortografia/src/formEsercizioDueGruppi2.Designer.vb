@@ -203,7 +203,7 @@ Partial Class formEsercizioDueGruppi2
         Me.CtrlDueSintesiAvanti1.TabIndex = 79
         Me.CtrlDueSintesiAvanti1.Testo1 = ""
         Me.CtrlDueSintesiAvanti1.Testo2 = ""
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Scanning
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = True
         '
         'formEsercizioDueGruppi2

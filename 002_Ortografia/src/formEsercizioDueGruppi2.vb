@@ -42,7 +42,7 @@ Friend Class formEsercizioDueGruppi2
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This is a default for TipoInput settings outside 0 to 3, which the Select below leaves
         ' unchanged.
-        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.qwerty
+        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
         ' If a font cannot be created, the designer fonts stay.
         Try
             ButtonModello.Font = CreaFont(ButtonModello.Font.Size)
@@ -54,13 +54,13 @@ Friend Class formEsercizioDueGruppi2
         End Try
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.qwerty
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Scanning
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.testuale
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScanCasuale
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         CtrlDueSintesiAvanti1.ImpostaControllo()

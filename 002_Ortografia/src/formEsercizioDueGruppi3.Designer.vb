@@ -202,7 +202,7 @@ Partial Class formEsercizioDueGruppi3
         Me.CtrlDueSintesiAvanti1.TabIndex = 79
         Me.CtrlDueSintesiAvanti1.Testo1 = ""
         Me.CtrlDueSintesiAvanti1.Testo2 = ""
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Due_impulsi_sintesi_e_scheda_e_scansione
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = True
         '
         'formEsercizioDueGruppi3

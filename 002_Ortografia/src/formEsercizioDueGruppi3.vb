@@ -48,7 +48,7 @@ Inherits System.Windows.Forms.Form
         Randomize()
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This is the default. It stays in place when the TipoInput setting is not 0 to 3.
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Un_impulso
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
         'impostazione tipo di font'
         Try
             ' ButtonModello is hidden and serves only as the font template for the answer buttons.
@@ -63,13 +63,13 @@ Inherits System.Windows.Forms.Form
         'Impostazione del tipo di input '
         Select Case My.Settings.TipoInput
             Case 0
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Un_impulso
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Due_impulsi_sintesi_e_scheda_e_scansione
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tre_impulsi_sintesi_scheda_e_scansione
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Input_da_tastiera
+                Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
 
         Me.CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione

@@ -41,7 +41,7 @@ Partial Class formEsercizioDueGruppi4
         Me.WinFormResizer1 = New FengariSystem.Windows.Forms.WinFormResizer(Me.components)
         Me.LabelParola = New System.Windows.Forms.Label()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.CtrlEsattiErratiOrizzontale1 = New LibBririvex.ctrlEsattiErratiOrizzontale()
+        Me.CtrlEsattiErratiOrizzontale1 = New LibIvana.ctrlEsattiErratiOrizzontale()
         Me.ButtonModello = New System.Windows.Forms.Button()
         Me.CtrlDueSintesiAvanti1 = New libTastiere.CtrlDueSintesiAvanti()
         Me.MainMenu1.SuspendLayout()
@@ -203,7 +203,7 @@ Partial Class formEsercizioDueGruppi4
         Me.CtrlDueSintesiAvanti1.TabIndex = 79
         Me.CtrlDueSintesiAvanti1.Testo1 = ""
         Me.CtrlDueSintesiAvanti1.Testo2 = ""
-        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DueScansioneAutomaticaConRipetizione
+        Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = True
         '
         'formEsercizioDueGruppi4
@@ -242,7 +242,7 @@ Partial Class formEsercizioDueGruppi4
     Friend WithEvents StampaSchedaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UsaCasellaDiTestoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibBririvex.ctrlEsattiErratiOrizzontale
+    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibIvana.ctrlEsattiErratiOrizzontale
     Friend WithEvents ButtonModello As System.Windows.Forms.Button
     Friend WithEvents CtrlDueSintesiAvanti1 As libTastiere.CtrlDueSintesiAvanti
 End Class

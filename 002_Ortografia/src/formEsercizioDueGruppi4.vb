@@ -15,7 +15,7 @@ Friend Class formEsercizioDueGruppi4
     Private Carattere2 As String = ""
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        LibBririvex.clsColoriForm.SfumaFormOrizzontale(LibBririvex.clsColoriForm.QualiColori.Colori4, Me, e.Graphics)
+        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.Colori4, Me, e.Graphics)
     End Sub
 
 
@@ -48,7 +48,7 @@ Friend Class formEsercizioDueGruppi4
         Randomize()
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' Default mode, kept when the saved TipoInput is outside 0 to 3.
-        CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.UnoSoloVerticale
+        CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Mouse
         ' If creating a font fails, the designer fonts stay in use.
         Try
             ButtonModello.Font = CreaFont(CInt(ButtonModello.Font.Size))
@@ -60,13 +60,13 @@ Friend Class formEsercizioDueGruppi4
         End Try
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.UnoSoloVerticale
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.DueScansioneAutomaticaConRipetizione
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.DueScansioneAutomaticaSenzaRipetizione
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.ConAvanzamentoDaTastiera
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         CtrlDueSintesiAvanti1.ImpostaControllo()
@@ -280,7 +280,7 @@ TrovaParola:
 
 
     Private Sub StampaScheda(ByVal SePdf As Boolean)
-        If Not LibBririvex.clsOO_Testo.ControllaPresenzaOpenOffice Then
+        If Not LibIvana.clsOO_Testo.ControllaPresenzaOpenOffice Then
             MsgBox("Non trovo OpenOffice installato su questo computer", MsgBoxStyle.Critical, "Azione annullata")
             Exit Sub
         End If
@@ -289,37 +289,37 @@ TrovaParola:
             ' For a PDF a hidden document is created, then saved and closed below. Otherwise a
             ' visible document is opened and saved.
             If SePdf Then
-                LibBririvex.clsOO_Testo.CreaDocumentoNascosto()
+                LibIvana.clsOO_Testo.CreaDocumentoNascosto()
             Else
-                LibBririvex.clsOO_Testo.CreaNuovoDocumento()
+                LibIvana.clsOO_Testo.CreaNuovoDocumento()
             End If
-            LibBririvex.clsOO_Testo.InserisciData()
+            LibIvana.clsOO_Testo.InserisciData()
             If My.Settings.MinuscoloMaiuscoloCorsivo = 1 Then
-                LibBririvex.clsOO_Testo.InserisciTitolo(QualeEsercizio.ToUpper())
+                LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio.ToUpper())
             Else
-                LibBririvex.clsOO_Testo.InserisciTitolo(QualeEsercizio)
+                LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio)
             End If
             TestoEsatti = "Esatti: " & CtrlEsattiErratiOrizzontale1.QuantiEsatti.ToString & "    Errati: " & CtrlEsattiErratiOrizzontale1.QuantiErrati.ToString
-            LibBririvex.clsOO_Testo.ScriviTesto(TestoEsatti, 0)
-            LibBririvex.clsOO_Testo.ScriviTesto("", 0)
+            LibIvana.clsOO_Testo.ScriviTesto(TestoEsatti, 0)
+            LibIvana.clsOO_Testo.ScriviTesto("", 0)
             ' Prints rows 0 to ParolaCorrente. A row with no "X" shows just the sentence, and one
             ' with errors shows the marks in parentheses.
             For I = 0 To ParolaCorrente
                 Dim TestoRiga As String = ""
                 If ("" & ListaParoleCompletate(I, 1)).Trim = "" Then
-                    LibBririvex.clsOO_Testo.ScriviTesto(("" & ListaParoleCompletate(I, 0)), 0)
+                    LibIvana.clsOO_Testo.ScriviTesto(("" & ListaParoleCompletate(I, 0)), 0)
                 Else
-                    LibBririvex.clsOO_Testo.ScriviTesto(ListaParoleCompletate(I, 0) & "   ( " & ListaParoleCompletate(I, 1) & " )", 0)
+                    LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(I, 0) & "   ( " & ListaParoleCompletate(I, 1) & " )", 0)
                 End If
             Next
         Catch ex As Exception
         End Try
         ' This runs even if writing the text failed inside the Try.
         If SePdf Then
-            LibBririvex.clsOO_Testo.SalvaPDF()
-            LibBririvex.clsOO_Testo.ChiudiDocumento()
+            LibIvana.clsOO_Testo.SalvaPDF()
+            LibIvana.clsOO_Testo.ChiudiDocumento()
         Else
-            LibBririvex.clsOO_Testo.SalvaDocumento()
+            LibIvana.clsOO_Testo.SalvaDocumento()
         End If
     End Sub
 
@@ -362,25 +362,25 @@ TrovaParola:
     End Sub
 
     Private Sub StampaSchedaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaSchedaToolStripMenuItem.Click
-        If Not LibBririvex.clsOO_Testo.ControllaPresenzaOpenOffice Then
+        If Not LibIvana.clsOO_Testo.ControllaPresenzaOpenOffice Then
             MsgBox("Non trovo OpenOffice installato su questo computer", MsgBoxStyle.Critical, "Azione annullata")
             Exit Sub
         End If
         Dim TestoRisposta As String
         Try
-            LibBririvex.clsOO_Testo.CreaNuovoDocumento()
-            LibBririvex.clsOO_Testo.InserisciData()
+            LibIvana.clsOO_Testo.CreaNuovoDocumento()
+            LibIvana.clsOO_Testo.InserisciData()
             If My.Settings.MinuscoloMaiuscoloCorsivo = 1 Then
-                LibBririvex.clsOO_Testo.InserisciTitolo(QualeEsercizio.ToUpper())
+                LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio.ToUpper())
             Else
-                LibBririvex.clsOO_Testo.InserisciTitolo(QualeEsercizio)
+                LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio)
             End If
             For I = 0 To (ElencoParole.Length / 2) - 1
                 TestoRisposta = ElencoParole(I, 0) & ""
                 ' The gap is widened on paper so the pupil has room to write. The blank shuffle
                 ' row prints as an empty line.
                 TestoRisposta = TestoRisposta.Replace("__", "____")
-                LibBririvex.clsOO_Testo.ScriviTesto(TestoRisposta, 0)
+                LibIvana.clsOO_Testo.ScriviTesto(TestoRisposta, 0)
             Next
         Catch
         End Try

@@ -55,7 +55,7 @@ Friend Class formEsercizioFrasi1
         Randomize()
 
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
-        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneClassica
+        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
 
 
         Try
@@ -71,13 +71,13 @@ Friend Class formEsercizioFrasi1
         ' Values other than 0 to 3 keep the ScansioneClassica set above.
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneClassica
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneCircolare
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneCircolareContinua
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneCircolareUno
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         ' Called after the type and interval are set so the control uses them.

@@ -60,7 +60,7 @@ Friend Class formEsercizioFrasi2
         Randomize()
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This is the fallback when My.Settings.TipoInput is not 0 to 3.
-        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DoppioClick
+        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
         Try
             ' A failure skips the remaining assignments, leaving those controls with designer
             ' fonts.
@@ -73,13 +73,13 @@ Friend Class formEsercizioFrasi2
         End Try
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DoppioClick
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.SelezioneTraDueTasti
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ScansioneAutomatica
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.SelezioneDueClick
+                CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         CtrlDueSintesiAvanti1.ImpostaControllo()

@@ -37,7 +37,7 @@ Partial Class formEsercizioRipasso3
     Me.WinFormResizer1 = New FengariSystem.Windows.Forms.WinFormResizer(Me.components)
     Me.LabelParola = New System.Windows.Forms.Label()
     Me.TextBox1 = New System.Windows.Forms.TextBox()
-    Me.CtrlEsattiErratiOrizzontale1 = New LibBririvex.ctrlEsattiErratiOrizzontale()
+    Me.CtrlEsattiErratiOrizzontale1 = New LibIvana.ctrlEsattiErratiOrizzontale()
     Me.ButtonModello = New System.Windows.Forms.Button()
     Me.CtrlDueSintesiAvanti1 = New libTastiere.CtrlDueSintesiAvanti()
     Me.MainMenu1.SuspendLayout
@@ -186,7 +186,7 @@ Partial Class formEsercizioRipasso3
     Me.CtrlDueSintesiAvanti1.TabIndex = 77
     Me.CtrlDueSintesiAvanti1.Testo1 = ""
     Me.CtrlDueSintesiAvanti1.Testo2 = ""
-    Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Menu4
+    Me.CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
     Me.CtrlDueSintesiAvanti1.UsaSintesiVocale = true
     '
     'formEsercizioRipasso3
@@ -223,7 +223,7 @@ End Sub
     Friend WithEvents ApriFoglioOpenOfficeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SalvaPDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibBririvex.ctrlEsattiErratiOrizzontale
+    Friend WithEvents CtrlEsattiErratiOrizzontale1 As LibIvana.ctrlEsattiErratiOrizzontale
     Friend WithEvents ButtonModello As System.Windows.Forms.Button
     Friend WithEvents CtrlDueSintesiAvanti1 As libTastiere.CtrlDueSintesiAvanti
 End Class

@@ -2,7 +2,7 @@ Option Explicit On
 
 
 Imports libTastiere
-Imports LibBririvex
+Imports LibIvana
 Imports System.IO
 
 Friend Class formEsercizioRipasso3
@@ -69,11 +69,11 @@ Private Sub mnuEsci_Click(ByVal sender As Object, ByVal e As System.EventArgs) H
             Case 0
                 CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Menu4
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Menu2
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Scansione
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
 

@@ -45,7 +45,7 @@ Friend Class formEsercizioRipassoDueColonne
         Randomize()
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This is the default. Only a TipoInput setting from 0 to 3 replaces it below.
-        CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.ScansionePulsanti
+        CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Mouse
 
         ' If building a font fails, the designer fonts are kept. ButtonModello is hidden and only
         ' supplies the font for the choice buttons.
@@ -61,13 +61,13 @@ Friend Class formEsercizioRipassoDueColonne
         CtrlDueSintesiAvanti1.PulsantiVisibili = False
         Select Case My.Settings.TipoInput
             Case 0
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.ScansionePulsanti
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Cursori
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.MovimentoMouse
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.SceltaMultipla
+                CtrlDueSintesiAvanti1.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         ' Called after every property is set.

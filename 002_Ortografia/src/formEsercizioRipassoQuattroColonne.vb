@@ -51,7 +51,7 @@ Friend Class formEsercizioRipassoQuattroColonne
         Randomize()
         CtrlDueSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' This value stands only if My.Settings.TipoInput is outside 0 to 3.
-        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ButtonMouse
+        CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
         Try
             ' If a font cannot be created, the designer fonts are kept.
             ButtonModello.Font = CreaFont(ButtonModello.Font.Size)
@@ -65,16 +65,16 @@ Friend Class formEsercizioRipassoQuattroColonne
         Select Case My.Settings.TipoInput
             Case 0
                 CtrlDueSintesiAvanti1.TipoInput = _
-                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.ButtonMouse
+                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse
             Case 1
                 CtrlDueSintesiAvanti1.TipoInput = _
-                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DoppioButtonMouse
+                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Tastiera
             Case 2
                 CtrlDueSintesiAvanti1.TipoInput = _
-                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.KeyboardInput
+                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.BiTasto
             Case 3
                 CtrlDueSintesiAvanti1.TipoInput = _
-                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.DoppioKeyboardInput
+                    libTastiere.CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         CtrlDueSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione
         CtrlDueSintesiAvanti1.ImpostaControllo()

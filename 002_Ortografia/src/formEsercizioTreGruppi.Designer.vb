@@ -194,7 +194,7 @@ Partial Class formEsercizioTreGruppi
         Me.CtrltreSintesiAvanti1.Testo1 = ""
         Me.CtrltreSintesiAvanti1.Testo2 = ""
         Me.CtrltreSintesiAvanti1.Testo3 = ""
-        Me.CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.TastierinoAssociato
+        Me.CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.Tastiera
         Me.CtrltreSintesiAvanti1.UsaSintesiVocale = True
         '
         'ButtonModello

@@ -45,7 +45,7 @@ Friend Class formEsercizioTreGruppi
         Randomize()
         CtrltreSintesiAvanti1.UsaSintesiVocale = My.Settings.UtilizzaSintesiVocale
         ' Fallback. A TipoInput setting outside 0 to 3 leaves this value.
-        CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.SoloPulsanti
+        CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.Mouse
         ' If font creation fails, the designer fonts stay.
         Try
             ButtonModello.Font = CreaFont(CInt(ButtonModello.Font.Size))
@@ -58,14 +58,14 @@ Friend Class formEsercizioTreGruppi
         'seleziona tastiera
         Select Case My.Settings.TipoInput
             Case 0
-                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.SoloPulsanti
+                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.Mouse
 
             Case 1
-                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.TastierinoAssociato
+                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.Tastiera
             Case 2
-                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.ScansioneRiga
+                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.BiTasto
             Case 3
-                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.UnPulsante
+                CtrltreSintesiAvanti1.TipoInput = libTastiere.CtrltreSintesiAvanti.TipologiaInput.MonoTasto
         End Select
         'imposta scansione
         CtrltreSintesiAvanti1.IntervalloScansione = My.Settings.IntervalloScansione

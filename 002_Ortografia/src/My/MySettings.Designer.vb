@@ -127,5 +127,33 @@ Namespace My
                 Me("TipoInput") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Celestini")>  _
+        Public Property QualiColori() As Global.LibIvana.clsColoriForm.QualiColori
+            Get
+                Return CType(Me("QualiColori"),Global.LibIvana.clsColoriForm.QualiColori)
+            End Get
+            Set
+                Me("QualiColori") = value
+            End Set
+        End Property
     End Class
+End Namespace
+
+Namespace My
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.Ortografia.My.MySettings
+            Get
+                Return Global.Ortografia.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace

@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+2973141f380f30214577d35d77da2d3bcbc1c705"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+c925962f951315e276ec1bd1990a4196bc63c37b"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
