@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+c925962f951315e276ec1bd1990a4196bc63c37b"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+744dd1cd9820f5f90841aa797f957eb1fc3cf148"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("libTastiere"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 

@@ -1,0 +1,54 @@
+Imports Ortografia
+Imports LibIvana.ctrlImpostaScansione
+
+Public Class AvvioConfiguraTests
+
+    <Fact>
+    Public Sub Avvio_apre_il_menu_e_chiude_la_finestra_iniziale()
+        SuThreadInterfaccia(Sub()
+                                My_Settings.MinuscoloMaiuscoloCorsivo = 0
+                                Ortografia.My.MyProject.Forms.FormAvvio.Show()
+                                Attendi()
+                                Ortografia.My.MyProject.Forms.FormAvvio.Button1.PerformClick()
+                                Attendi()
+                                Assert.True(Application.OpenForms.OfType(Of FormMenu).Single().Visible)
+                                Assert.Empty(Application.OpenForms.OfType(Of FormAvvio))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Configura_salva_le_scelte_e_le_ripresenta()
+        SuThreadInterfaccia(Sub()
+                                My_Settings.MinuscoloMaiuscoloCorsivo = 2
+                                My_Settings.TipoInput = 0
+                                My_Settings.SuoniRinforzo = True
+                                Dim Configura As FormConfigura = Ortografia.My.MyProject.Forms.FormConfigura
+                                Configura.Show()
+                                Attendi()
+                                Assert.True(Configura.RadioButton7.Checked)
+                                Configura.RadioButton5.Checked = True
+                                Configura.CheckBoxSuoni.Checked = False
+                                Configura.CtrlImpostaScansione1.TipoInput = EnumTipoInput.Joystick
+                                Configura.CtrlImpostaScansione1.IntervalloScansione = 7
+                                Configura.EsciToolStripMenuItem.PerformClick()
+                                Attendi()
+                                Assert.True(Configura.IsDisposed)
+                                Assert.True(Application.OpenForms.OfType(Of FormMenu).Single().Visible)
+                                Assert.Equal(0, My_Settings.MinuscoloMaiuscoloCorsivo)
+                                Assert.Equal(2, My_Settings.TipoInput)
+                                Assert.Equal(7, My_Settings.IntervalloScansione)
+                                Assert.False(My_Settings.SuoniRinforzo)
+
+                                My_Settings.Save()
+                                My_Settings.Reload()
+                                Configura = Ortografia.My.MyProject.Forms.FormConfigura
+                                Configura.Show()
+                                Attendi()
+                                Assert.True(Configura.RadioButton5.Checked)
+                                Assert.False(Configura.CheckBoxSuoni.Checked)
+                                Assert.Equal(EnumTipoInput.Joystick, Configura.CtrlImpostaScansione1.TipoInput)
+                                Assert.Equal(7, Configura.CtrlImpostaScansione1.IntervalloScansione)
+                            End Sub)
+    End Sub
+
+End Class
