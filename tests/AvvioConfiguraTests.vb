@@ -17,6 +17,33 @@ Public Class AvvioConfiguraTests
     End Sub
 
     <Fact>
+    Public Sub Ogni_menu_di_argomento_si_apre_e_torna_al_menu()
+        SuThreadInterfaccia(Sub()
+                                My_Settings.MinuscoloMaiuscoloCorsivo = 0
+                                Dim Menu As FormMenu = Ortografia.My.MyProject.Forms.FormMenu
+                                Menu.Show()
+                                Attendi()
+                                Dim Percorsi As New Dictionary(Of Button, Type) From {
+                                    {Menu.Button1, GetType(FormMenuSuoniSimili)}, {Menu.Button2, GetType(FormMenuChiGhi)},
+                                    {Menu.Button3, GetType(FormMenuGruppi)}, {Menu.Button4, GetType(FormMenuAccento)},
+                                    {Menu.Button6, GetType(FormMenuCQ)}, {Menu.Button7, GetType(FormMenuDoppie)},
+                                    {Menu.Button8, GetType(FormMenuH)}, {Menu.Button9, GetType(FormMenuApostrofo)}}
+                                For Each Percorso In Percorsi
+                                    Dim Aperto As Form = Application.OpenForms.OfType(Of FormMenu).Single()
+                                    CType(Aperto.Controls(Percorso.Key.Name), Button).PerformClick()
+                                    Attendi()
+                                    Dim Argomento As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.GetType() Is Percorso.Value)
+                                    Assert.True(Argomento.Visible)
+                                    Assert.Empty(Application.OpenForms.OfType(Of FormMenu))
+                                    CType(Argomento.Controls.Find("Button5", True).Single(), Button).PerformClick()
+                                    Attendi()
+                                    Assert.True(Argomento.IsDisposed)
+                                Next
+                                Assert.True(Application.OpenForms.OfType(Of FormMenu).Single().Visible)
+                            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Configura_salva_le_scelte_e_le_ripresenta()
         SuThreadInterfaccia(Sub()
                                 My_Settings.MinuscoloMaiuscoloCorsivo = 2

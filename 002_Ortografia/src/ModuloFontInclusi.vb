@@ -19,8 +19,9 @@ Module ModuloFontInclusi
         Get
             ' Carica il font se necessario:
             If MiaPrivateFontCollection1 Is Nothing Then LoadFont()
-            ' Each call returns a new Font owned by the caller.
-            Return New Font(MiaPrivateFontCollection1.Families(0), DimensioneFont, style)
+            ' Each call returns a new Font owned by the caller. It is built from the family's name:
+            ' Mono's libgdiplus cannot measure or draw a family taken from a PrivateFontCollection.
+            Return New Font(MiaPrivateFontCollection1.Families(0).Name, DimensioneFont, style)
         End Get
     End Property
 
@@ -29,7 +30,7 @@ Module ModuloFontInclusi
         Get
             ' Carica il font se necessario:
             If MiaPrivateFontCollection2 Is Nothing Then LoadFont()
-            Return New Font(MiaPrivateFontCollection2.Families(0), DimensioneFont, style)
+            Return New Font(MiaPrivateFontCollection2.Families(0).Name, DimensioneFont, style)
         End Get
     End Property
 
