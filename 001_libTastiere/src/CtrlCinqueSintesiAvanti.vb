@@ -324,7 +324,7 @@ Public Class CtrlCinqueSintesiAvanti
     ''' </summary>
     Private Sub MioHookTastiera_KeyDown(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyDown
         If m_TipoInput = TipologiaInput.MonoTasto Then
-            ' Keys are matched by the lower-cased enum name, not by key code.
+            ' Keys are matched by the lower-cased enum name, Return by its key code.
             If Key.ToString.ToLower = "space" Then
                 TimerScansione.Stop()
             End If
@@ -337,7 +337,7 @@ Public Class CtrlCinqueSintesiAvanti
         If m_TipoInput = TipologiaInput.BiTasto Then
             'Fa avanzare la scansione del pulsante spaziatrice o Enter
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
@@ -345,7 +345,7 @@ Public Class CtrlCinqueSintesiAvanti
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -367,7 +367,7 @@ Public Class CtrlCinqueSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 'Conferma la selezione del pulsante evidenziato
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If

@@ -295,7 +295,7 @@ Public Class CtrlDueLargheSintesiAvanti
 
 
     ''' <summary>
-    ''' Key names are compared in lower case: "space", "return", "left", "right".
+    ''' Key names are compared in lower case: "space", "left", "right"; Return by its code (Mono names it Enter).
     ''' </summary>
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.Mouse Then Exit Sub
@@ -304,11 +304,11 @@ Public Class CtrlDueLargheSintesiAvanti
             If AvantiAttivo Then
                 ' Once only the next button is enabled, either key confirms. Exit Sub keeps space
                 ' from also moving the highlight.
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 Exit Sub
             Else
                 If Key.ToString.ToLower = "space" Then CasellaADestra()
-                If Key.ToString.ToLower = "return" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
 
         End If
@@ -324,7 +324,7 @@ Public Class CtrlDueLargheSintesiAvanti
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.Tastiera Then
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
-            If Key.ToString.ToLower = "return" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
 
 

@@ -301,8 +301,8 @@ Public Class CtrlDueSintesiAvanti
 
         If (m_TipoInput <> TipologiaInput.MonoTasto) Then Exit Sub
 
-        ' Keys are matched by their lower-case enum names, such as "space", "return", "left"
-        ' and "right".
+        ' Keys are matched by their lower-case enum names, such as "space", "left" and
+        ' "right"; Return by its code, as Mono names it Enter.
         If (Key.ToString.ToLower = "space") Then ' On/Off della scansione automatica del timer quando è premuto il tasto spazio
             TimerScansione.Stop()
         End If
@@ -319,7 +319,7 @@ Public Class CtrlDueSintesiAvanti
             ' When Avanti is enabled, both Return and Space confirm the choice. Space does not
             ' move the highlight in this case.
             If AvantiAttivo Then ' Con l'avanti è attivo, si è entrati in un sottomenu, con il tasto spazio non sposto la casella ma confermo la scelta
-                If (Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space") Then
+                If (Key = Keys.Return Or Key.ToString.ToLower = "space") Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Exit Sub
                 End If
@@ -327,7 +327,7 @@ Public Class CtrlDueSintesiAvanti
             Else
                 ' In two-switch mode, Space moves the highlight and Return confirms it.
                 If (Key.ToString.ToLower = "space") Then CasellaADestra()
-                If (Key.ToString.ToLower = "return") Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return) Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
 
             End If
         End If
@@ -349,7 +349,7 @@ Public Class CtrlDueSintesiAvanti
             ' la gestione degli eventi è interna al controllo
             If (Key.ToString.ToLower = "right") Then CasellaADestra()
             If (Key.ToString.ToLower = "left") Then CasellaASinistra()
-            If (Key.ToString.ToLower = "return") Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If (Key = Keys.Return) Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
 
         End If
 

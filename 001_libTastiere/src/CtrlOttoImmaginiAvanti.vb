@@ -277,7 +277,7 @@ Public Class CtrlOttoImmaginiAvanti
         If m_TipoInput = TipologiaInput.BiTasto Then
             ' While next is active it is the only selectable button, so either key confirms it.
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Return
                 End If
@@ -286,7 +286,7 @@ Public Class CtrlOttoImmaginiAvanti
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Exit Sub
                 End If
@@ -303,7 +303,7 @@ Public Class CtrlOttoImmaginiAvanti
         If m_TipoInput = TipologiaInput.Tastiera Then
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
-            If Key.ToString.ToLower = "return" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
     End Sub
 

@@ -355,13 +355,13 @@ Public Class CtrlSeiSintesiAvanti
         If m_TipoInput = CtrlSeiSintesiAvanti.TipologiaInput.BiTasto Then
             ' While next is active it is the only selectable button, so either key confirms it.
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
                 ' Space steps the highlight and Return confirms it.
                 If Key.ToString.ToLower = "space" Then CasellaADestra()
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -377,7 +377,7 @@ Public Class CtrlSeiSintesiAvanti
         If m_TipoInput = CtrlSeiSintesiAvanti.TipologiaInput.Tastiera Then
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If

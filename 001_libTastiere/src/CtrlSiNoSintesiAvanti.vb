@@ -138,6 +138,8 @@ Public Class CtrlSiNoSintesiAvanti
         End Get
         Set(ByVal value As Boolean)
             m_PulsantiVisibili = value
+            ButtonSi.Visible = m_PulsantiVisibili
+            ButtonNo.Visible = m_PulsantiVisibili
         End Set
     End Property
 
@@ -278,7 +280,7 @@ Public Class CtrlSiNoSintesiAvanti
             If AvantiAttivo Then
                 ' While the next button is active, Space also confirms, since the selection has
                 ' nothing else to move to.
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
@@ -286,7 +288,7 @@ Public Class CtrlSiNoSintesiAvanti
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -308,7 +310,7 @@ Public Class CtrlSiNoSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
 
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If

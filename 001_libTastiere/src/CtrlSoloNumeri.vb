@@ -213,7 +213,7 @@ Public Class CtrlSoloNumeri
             If Key.ToString.ToLower = "space" Then
                 Call CasellaADestra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
@@ -234,7 +234,7 @@ Public Class CtrlSoloNumeri
             If Key.ToString.ToLower = "left" Then
                 Call CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If

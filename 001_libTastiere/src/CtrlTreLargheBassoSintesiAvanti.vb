@@ -311,14 +311,14 @@ Public Class CtrlTreLargheBassoSintesiAvanti
         If m_TipoInput = TipologiaInput.Mouse Then Return
         If m_TipoInput = TipologiaInput.BiTasto Then
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -336,7 +336,7 @@ Public Class CtrlTreLargheBassoSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If

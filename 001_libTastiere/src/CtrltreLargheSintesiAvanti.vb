@@ -320,7 +320,7 @@ Public Class CtrltreLargheSintesiAvanti
             ' While Avanti is active it is the only enabled button, so Space cannot move anywhere
             ' and both keys confirm it.
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
@@ -330,7 +330,7 @@ Public Class CtrltreLargheSintesiAvanti
                 End If
 
 
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -354,7 +354,7 @@ Public Class CtrltreLargheSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If

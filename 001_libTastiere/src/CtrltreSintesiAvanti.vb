@@ -324,13 +324,13 @@ Public Class CtrltreSintesiAvanti
             ' Here only Avanti is enabled, so space confirms the current button instead of moving.
             ' Exit Sub keeps the space key from reaching the move below.
             If AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 Exit Sub
             Else
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key.ToString.ToLower = "return" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
 
@@ -354,7 +354,7 @@ Public Class CtrltreSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key.ToString.ToLower = "return" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
     End Sub
 

@@ -330,7 +330,7 @@ Public Class CtrlNumeri
             ' With Avanti enabled, either switch confirms. AttivaAvanti has already moved the
             ' highlight onto Avanti.
             If Me.AvantiAttivo Then
-                If Key.ToString.ToLower = "return" Or Key.ToString.ToLower = "space" Then
+                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
@@ -340,7 +340,7 @@ Public Class CtrlNumeri
                     Me.CasellaADestra()
                 End If
 
-                If Key.ToString.ToLower = "return" Then
+                If Key = Keys.Return Then
                     RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
@@ -363,7 +363,7 @@ Public Class CtrlNumeri
                 Me.CasellaASinistra()
             End If
 
-            If Key.ToString.ToLower = "return" Then
+            If Key = Keys.Return Then
                 RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
