@@ -134,7 +134,7 @@ Public Class CtrlCinqueSintesiAvanti
     End Property
 
     ''' <summary>
-    ''' Only Button1-Button3 are affected. Buttons 4 and 5 keep their visibility.
+    ''' Only the five answer buttons are affected; speech and Avanti keep their visibility.
     ''' </summary>
     Public Property PulsantiVisibili() As Boolean
         Get
@@ -145,6 +145,8 @@ Public Class CtrlCinqueSintesiAvanti
             Button1.Visible = m_PulsantiVisibili
             Button2.Visible = m_PulsantiVisibili
             Button3.Visible = m_PulsantiVisibili
+            Button4.Visible = m_PulsantiVisibili
+            Button5.Visible = m_PulsantiVisibili
         End Set
     End Property
 
