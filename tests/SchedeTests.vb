@@ -3,12 +3,9 @@ Imports Ortografia
 ''' <summary>Worksheets written through LibIvana.clsOO_Testo, which hands them to LibreOffice.</summary>
 Public Class SchedeTests
 
-    ''' <summary>Writes a word list beside the program and points the archive at a fresh folder.</summary>
-    Private Shared Function Prepara(ByVal Lista As String, ByVal Riga As String) As String
+    ''' <summary>Points the archive at a fresh folder beside the program.</summary>
+    Private Shared Function Prepara() As String
         Dim Base As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim FileLista As String = IO.Path.Combine(Base, "testi", Lista)
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileLista))
-        IO.File.WriteAllText(FileLista, Riga & vbLf)
         Dim Archivio As String = IO.Path.Combine(Base, "Schede")
         If IO.Directory.Exists(Archivio) Then IO.Directory.Delete(Archivio, True)
         LibIvana.clsGestioneCartelle.NomeArea = Base
@@ -29,17 +26,21 @@ Public Class SchedeTests
 
     <Fact>
     Public Sub SalvaPDF_scrive_i_conteggi_e_le_parole_svolte()
-        Dim Archivio As String = Prepara(IO.Path.Combine("SuoniSimili", "bp.txt"), "x#_arca#b")
+        Dim Archivio As String = Prepara()
+        Dim Svolta As String = ""
         SuThreadInterfaccia(Sub()
                                 ModuloBase.QualeEsercizio = "b  p"
                                 ModuloBase.QualeMenu = "SuoniSimili"
                                 Dim Esercizio As formEsercizioDueLettere = Ortografia.My.MyProject.Forms.formEsercizioDueLettere
                                 Esercizio.Show()
                                 Attendi()
-                                ' Mouse: a click on "p" (wrong), then on "b" (right).
-                                Clicca(Esercizio, "Button2")
-                                Clicca(Esercizio, "Button1")
+                                ' Mouse: a click on the wrong letter, then on the right one.
+                                Dim Giusto As String = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "SuoniSimili", "bp.txt")).
+                                    Select(Function(r) r.Split("#"c)).First(Function(c) c.Length > 2 AndAlso c(1) = Esercizio.LabelParola.Text)(2).ToLower
+                                Clicca(Esercizio, If(Giusto = "b", "Button2", "Button1"))
+                                Clicca(Esercizio, If(Giusto = "b", "Button1", "Button2"))
                                 Attendi()
+                                Svolta = Esercizio.LabelParola.Text
                                 Esercizio.SalvaPDFToolStripMenuItem.PerformClick()
                             End Sub)
         Dim Pdf As String = IO.Directory.GetFiles(Archivio, "b  p *.pdf").Single()
@@ -47,12 +48,12 @@ Public Class SchedeTests
         Dim Testo As String = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Contains("Esatti: 1", Testo)
         Assert.Contains("Errati: 1", Testo)
-        Assert.Contains("barca ( X )", Testo.Replace("   ", " "))
+        Assert.Contains(Svolta & " ( X )", Testo.Replace("   ", " "))
     End Sub
 
     <Fact>
     Public Sub StampaScheda_scrive_l_elenco_con_lo_spazio_allargato()
-        Dim Archivio As String = Prepara(IO.Path.Combine("doppie", "b.txt"), "x#ba__o#bb")
+        Dim Archivio As String = Prepara()
         SuThreadInterfaccia(Sub()
                                 ModuloBase.QualeEsercizio = "b"
                                 ModuloBase.QualeMenu = "Doppie"
@@ -64,7 +65,9 @@ Public Class SchedeTests
         Dim Righe() As String = IO.File.ReadAllLines(IO.Directory.GetFiles(Archivio, "b *.txt").Single())
         Assert.Equal(Date.Today.ToShortDateString(), Righe(0))
         Assert.Equal("b", Righe(1))
-        Assert.Contains("ba___o", Righe)
+        For Each Riga As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "doppie", "b.txt"))
+            If Riga.Trim <> "" Then Assert.Contains(Riga.Split("#"c)(1).Replace("__", "___"), Righe)
+        Next
     End Sub
 
 End Class
