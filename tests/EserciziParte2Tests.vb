@@ -4,8 +4,7 @@ Imports libTastiere
 ''' <summary>
 ''' Doppie, qu/cqu, H, apostrofo and the sentence exercises, opened from their menu buttons as the
 ''' program opens them. Answers go through one switch (TipoInput 3: the highlight is moved by
-''' the control's own calls, releasing Space confirms; under Mono Keys.Return names itself
-''' "Enter", which the controls' Return checks miss); the right answer comes from the list.
+''' the control's own calls, releasing Space confirms); the right answer comes from the list.
 ''' </summary>
 Public Class EserciziParte2Tests
 
