@@ -1,0 +1,166 @@
+Imports Ortografia
+
+''' <summary>
+''' The three review forms, opened by their menu buttons: each list under testi\Ripasso\ in the
+''' format its loader reads, answers typed in the text box and counted, Avanti, Esci.
+''' </summary>
+Public Class RipassoTests
+
+    ' Field of the answer in each list: formEsercizioRipassoQuattroColonne reads field 4, the others field 2.
+    Private Shared Function Risposta(ByVal NomeFile As String, ByVal Parola As String, ByVal Campo As Integer) As String
+        For Each Riga As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", NomeFile & ".txt"))
+            Dim Campi() As String = Riga.Split("#"c)
+            If Campi(1) = Parola Then Return Campi(Campo)
+        Next
+        Throw New Exception("'" & Parola & "' non è in " & NomeFile)
+    End Function
+
+    ' Types in the text box and releases Enter on it, as the form's KeyUp handler receives it.
+    Private Shared Sub Scrivi(ByVal Casella As TextBox, ByVal Testo As String)
+        Casella.Text = Testo
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Casella, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    Private Shared Function Casella(ByVal F As Form) As TextBox
+        Return CType(F.Controls.Find("TextBox1", True)(0), TextBox)
+    End Function
+
+    Private Shared Function Parola(ByVal F As Form) As String
+        Return F.Controls.Find("LabelParola", True)(0).Text
+    End Function
+
+    Private Shared Function Conta(ByVal F As Form) As LibIvana.ctrlEsattiErratiOrizzontale
+        Return CType(F.Controls.Find("CtrlEsattiErratiOrizzontale1", True)(0), LibIvana.ctrlEsattiErratiOrizzontale)
+    End Function
+
+    Private Shared Sub Esci(ByVal F As Form)
+        CType(F.Controls.Find("MainMenu1", True)(0), MenuStrip).Items.Find("mnuEsci", True)(0).PerformClick()
+        Attendi(100)
+    End Sub
+
+    ' The menu closes when it opens a review, so Esci shows a new instance of its class.
+    Private Shared Function MenuAperto(ByVal Menu As Form) As Form
+        Return Application.OpenForms.Cast(Of Form).Single(Function(F) F.GetType() Is Menu.GetType())
+    End Function
+
+    ' A mouse release on one of the keyboard control's buttons, as a click raises ClickSulPulsante.
+    Private Shared Sub Premi(ByVal F As Form, ByVal NomePulsante As String)
+        Dim Pulsante As Control = F.Controls.Find(NomePulsante, True)(0)
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    Private Shared Sub Prepara(ByVal TipoInput As Integer)
+        My_Settings.MinuscoloMaiuscoloCorsivo = 0
+        My_Settings.UtilizzaSintesiVocale = True
+        My_Settings.SuoniRinforzo = False
+        My_Settings.UtilizzaCursorePersonalizzato = False
+        My_Settings.TipoInput = TipoInput
+        Ortografia.My.MyProject.Forms.FormVoce.Show()
+    End Sub
+
+    ' Right and wrong answers counted, Avanti to the next item, Esci to the menu.
+    Private Shared Sub Esercita(Of T As Form)(ByVal Menu As Form, ByVal Pulsante As Button, ByVal NomeFile As String, ByVal Campo As Integer)
+        Menu.Show()
+        Attendi()
+        Pulsante.PerformClick()
+        Attendi()
+        Dim Esercizio As Form = Application.OpenForms.OfType(Of T).Single()
+        Dim Vuota As String = Parola(Esercizio)
+        Dim Giusta As String = Risposta(NomeFile, Vuota, Campo)
+        Scrivi(Casella(Esercizio), "x")
+        Scrivi(Casella(Esercizio), Giusta.ToUpper)
+        Assert.Equal(1, Conta(Esercizio).QuantiEsatti)
+        Assert.Equal(1, Conta(Esercizio).QuantiErrati)
+        Assert.Equal(Vuota.Replace("__", Giusta).ToLower, Parola(Esercizio))
+        Premi(Esercizio, "ButtonAvanti")
+        Attendi()
+        Assert.Contains("__", Parola(Esercizio))
+        Assert.True(Casella(Esercizio).Enabled)
+        Esci(Esercizio)
+        Assert.True(Esercizio.IsDisposed)
+        Assert.True(MenuAperto(Menu).Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Ripasso_CQ_in_due_colonne_conta_e_torna_al_menu()
+        SuThreadInterfaccia(Sub()
+                                Prepara(0)
+                                Dim Menu = Ortografia.My.MyProject.Forms.FormMenuCQ
+                                Esercita(Of formEsercizioRipassoDueColonne)(Menu, Menu.Button12, "RipassoCQ", 2)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Ripasso_doppie_in_quattro_colonne_conta_e_torna_al_menu()
+        SuThreadInterfaccia(Sub()
+                                Prepara(0)
+                                Dim Menu = Ortografia.My.MyProject.Forms.FormMenuDoppie
+                                Esercita(Of formEsercizioRipassoQuattroColonne)(Menu, Menu.Button12, "RipassoDoppie", 4)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Ripasso_uso_dell_H_conta_e_torna_al_menu()
+        SuThreadInterfaccia(Sub()
+                                Prepara(0)
+                                Dim Menu = Ortografia.My.MyProject.Forms.FormMenuH
+                                Esercita(Of formEsercizioRipasso3)(Menu, Menu.Button4, "RipassoH", 2)
+                            End Sub)
+    End Sub
+
+    ' Every review button finds its list in its loader's format; every answer fits the box's MaxLength.
+    Private Shared Sub ApriEControlla(ByVal Menu As Form, ByVal Pulsante As Button, ByVal NomeFile As String, ByVal Campo As Integer)
+        Menu.Show()
+        Attendi(100)
+        Pulsante.PerformClick()
+        Attendi()
+        Dim Esercizio As Form = Application.OpenForms.Cast(Of Form).Single(Function(F) F.Name.StartsWith("formEsercizioRipasso"))
+        For Each Riga As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", NomeFile & ".txt"))
+            Assert.Contains("__", Riga.Split("#"c)(1))
+            Assert.InRange(Riga.Split("#"c)(Campo).Length, 1, Casella(Esercizio).MaxLength)
+        Next
+        Scrivi(Casella(Esercizio), Risposta(NomeFile, Parola(Esercizio), Campo))
+        Assert.Equal(1, Conta(Esercizio).QuantiEsatti)
+        Esci(Esercizio)
+        Assert.True(MenuAperto(Menu).Visible)
+        MenuAperto(Menu).Close()
+    End Sub
+
+    <Fact>
+    Public Sub Ogni_pulsante_ripasso_carica_la_sua_lista()
+        SuThreadInterfaccia(Sub()
+                                Prepara(0)
+                                Dim Forms = Ortografia.My.MyProject.Forms
+                                ApriEControlla(Forms.FormMenuSuoniSimili, Forms.FormMenuSuoniSimili.Button12, "RipassoSuoniSimili", 2)
+                                ApriEControlla(Forms.FormMenuChiGhi, Forms.FormMenuChiGhi.Button12, "RipassoCaCia", 2)
+                                ApriEControlla(Forms.FormMenuGruppi, Forms.FormMenuGruppi.Button12, "RipassoGruppi", 2)
+                                ApriEControlla(Forms.FormMenuAccento, Forms.FormMenuAccento.Button12, "RipassoAccento", 4)
+                            End Sub)
+    End Sub
+
+    ' An empty Enter counts nothing; after the last item Avanti starts the list again.
+    <Fact>
+    Public Sub Invio_vuoto_non_conta_e_la_lista_ricomincia_alla_fine()
+        SuThreadInterfaccia(Sub()
+                                Prepara(0)
+                                Dim Menu = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
+                                Menu.Show()
+                                Attendi()
+                                Menu.Button12.PerformClick()
+                                Attendi()
+                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioRipassoDueColonne).Single()
+                                Scrivi(Esercizio.TextBox1, "")
+                                Assert.Equal(0, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati)
+                                Dim Viste As New List(Of String)
+                                Dim Righe As Integer = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", "RipassoSuoniSimili.txt")).Length
+                                For i As Integer = 0 To Righe
+                                    Viste.Add(Esercizio.LabelParola.Text)
+                                    Scrivi(Esercizio.TextBox1, Risposta("RipassoSuoniSimili", Esercizio.LabelParola.Text, 2))
+                                    Premi(Esercizio, "ButtonAvanti")
+                                Next
+                                Assert.Equal(Righe, Viste.Take(Righe).Distinct().Count())
+                                Assert.Equal(Righe + 1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
+                            End Sub)
+    End Sub
+
+End Class
