@@ -78,4 +78,34 @@ Public Class AvvioConfiguraTests
                             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Maiuscolo_disegna_la_parola_dell_esercizio_in_lettere_maiuscole()
+        SuThreadInterfaccia(Sub()
+                                My_Settings.MinuscoloMaiuscoloCorsivo = 1
+                                My_Settings.UtilizzaSintesiVocale = False
+                                Dim Menu As FormMenuSuoniSimili = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
+                                Menu.Show()
+                                Attendi()
+                                Menu.Button1.PerformClick()
+                                Attendi()
+                                Dim Parola As Label = Application.OpenForms.OfType(Of formEsercizioDueLettere).Single().LabelParola
+                                Assert.NotEqual(Parola.Text.ToUpper, Parola.Text)
+                                Assert.NotEqual(Disegna("", Parola.Font), Disegna(Parola.Text, Parola.Font))
+                                Assert.Equal(Disegna(Parola.Text.ToUpper, Parola.Font), Disegna(Parola.Text, Parola.Font))
+                            End Sub)
+    End Sub
+
+    ''' <summary>The text drawn in that font, black on white, as the bitmap's bytes.</summary>
+    Private Shared Function Disegna(ByVal Testo As String, ByVal Carattere As Font) As Byte()
+        Using Figura As New Bitmap(1600, 300), g As Graphics = Graphics.FromImage(Figura)
+            g.Clear(Color.White)
+            g.DrawString(Testo, Carattere, Brushes.Black, 0, 0)
+            Dim Dati = Figura.LockBits(New Rectangle(Point.Empty, Figura.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+            Dim Pixel(Dati.Stride * Dati.Height - 1) As Byte
+            Runtime.InteropServices.Marshal.Copy(Dati.Scan0, Pixel, 0, Pixel.Length)
+            Figura.UnlockBits(Dati)
+            Return Pixel
+        End Using
+    End Function
+
 End Class

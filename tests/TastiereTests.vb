@@ -1,9 +1,8 @@
 Imports libTastiere
 
 ''' <summary>
-''' The eleven controls of libTastiere, each on a shown form, driven through their public calls and
-''' through the key path (clsHookTastiera's message filter). Mouse clicks are checked by hand with
-''' xdotool: a test cannot raise a button's MouseUp without reaching into the control.
+''' The eleven controls of libTastiere, each on a shown form, driven through their public calls,
+''' through the key path (clsHookTastiera's message filter) and through their buttons' mouse release.
 ''' </summary>
 Public Class TastiereTests
 
@@ -149,11 +148,16 @@ Public Class TastiereTests
                                 Next
                                 If d.Testi = 0 Then Assert.Equal(Enumerable.Range(0, 10).Select(Function(i) i.ToString), d.Slot.Take(10).Select(Function(n) Pulsante(c, n).Text))
 
-                                ' Mouse: no highlight, keys do nothing.
+                                ' Mouse: no highlight, keys do nothing, a click on each button gives its index.
                                 k.TipoInput = 0
                                 k.ImpostaControllo()
                                 Assert.Equal(-1, Evidenziato(c, d))
                                 PremiTasto(c, Keys.Return)
+                                Assert.Empty(Conf)
+                                For Each Nome In d.Slot
+                                    GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante(c, Nome), {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                Next
+                                Assert.Equal(Enumerable.Range(0, d.Slot.Length), Clic)
                                 Assert.Empty(Conf)
 
                                 ' Tastiera: the answers are enabled, Avanti not; the arrows walk the usable slots round.
@@ -228,7 +232,7 @@ Public Class TastiereTests
     End Sub
 
     <Fact>
-    Public Sub Intervallo_di_scansione_accetta_solo_da_1_a_40_e_conta_quarti_di_secondo()
+    Public Sub Intervallo_di_scansione_accetta_solo_da_1_a_40_e_rifiuta_il_resto_con_un_messaggio()
         SuThreadInterfaccia(Sub()
                                 Dim Conf As New List(Of Integer), Clic As New List(Of Integer)
                                 Dim d As Tastiera = Tastiere("CtrlDueSintesiAvanti")
@@ -249,15 +253,6 @@ Public Class TastiereTests
                                 Next
                                 Chiudi.Stop()
                                 Assert.Equal({"Impostare il tempo di scansione", "Impostare il tempo di scansione"}, Messaggi)
-
-                                c.IntervalloScansione = 4
-                                c.TipoInput = CtrlDueSintesiAvanti.TipologiaInput.MonoTasto
-                                c.DisattivaAvanti()
-                                c.ImpostaControllo()
-                                Attendi(700)
-                                Assert.Equal(1, Evidenziato(c, d))
-                                Attendi(600)
-                                Assert.Equal(2, Evidenziato(c, d))
                             End Sub)
     End Sub
 

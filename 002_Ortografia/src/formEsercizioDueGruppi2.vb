@@ -498,7 +498,7 @@ LBLGeneraEsercizio:
     End Sub
 
     Private Sub CtrlDueSintesiAvanti1_PulsanteConfermato(PulsanteControlloSelezionato As Integer) Handles CtrlDueSintesiAvanti1.PulsanteConfermato
-        ' With setting 0 (qwerty) confirmations are ignored, and only ClickSulPulsante drives the
+        ' With setting 0 (Mouse) confirmations are ignored, and only ClickSulPulsante drives the
         ' exercise.
         If My.Settings.TipoInput = 0 Then
             Exit Sub

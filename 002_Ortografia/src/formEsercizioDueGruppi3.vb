@@ -497,7 +497,7 @@ Inherits System.Windows.Forms.Form
     End Sub
 
     Private Sub CtrlDueSintesiAvanti1_PulsanteConfermato(PulsanteControlloSelezionato As Integer) Handles CtrlDueSintesiAvanti1.PulsanteConfermato
-        ' Setting 0 maps to Un_impulso. In that mode confirmations do nothing here, and answers
+        ' Setting 0 maps to Mouse. In that mode confirmations do nothing here, and answers
         ' arrive only through ClickSulPulsante.
         If My.Settings.TipoInput = 0 Then
             Exit Sub

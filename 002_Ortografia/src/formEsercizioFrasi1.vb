@@ -68,7 +68,7 @@ Friend Class formEsercizioFrasi1
         Catch ex As Exception
         End Try
 
-        ' Values other than 0 to 3 keep the ScansioneClassica set above.
+        ' Values other than 0 to 3 keep the Mouse set above.
         Select Case My.Settings.TipoInput
             Case 0
                 CtrlDueSintesiAvanti1.TipoInput = libTastiere.CtrlDueSintesiAvanti.TipologiaInput.Mouse

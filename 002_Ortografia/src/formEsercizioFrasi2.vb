@@ -549,7 +549,7 @@ Friend Class formEsercizioFrasi2
     End Sub
 
     Private Sub CtrlDueSintesiAvanti1_PulsanteConfermato(PulsanteControlloSelezionato As Integer) Handles CtrlDueSintesiAvanti1.PulsanteConfermato
-        ' With setting 0 (double click) confirmation is ignored, so answers arrive only through
+        ' With setting 0 (Mouse) confirmation is ignored, so answers arrive only through
         ' ClickSulPulsante.
         If My.Settings.TipoInput = 0 Then Exit Sub
         Select Case PulsanteControlloSelezionato

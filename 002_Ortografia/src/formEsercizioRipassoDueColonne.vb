@@ -388,7 +388,7 @@ Friend Class formEsercizioRipassoDueColonne
     End Sub
 
     Private Sub CtrlDueSintesiAvanti1_PulsanteConfermato(ByVal PulsanteControlloSelezionato As Integer) Handles CtrlDueSintesiAvanti1.PulsanteConfermato
-        ' In scanning mode (setting 0) this event does nothing; only ClickSulPulsante acts on a
+        ' In Mouse mode (setting 0) this event does nothing; only ClickSulPulsante acts on a
         ' choice.
         If My.Settings.TipoInput = 0 Then
             Exit Sub
