@@ -16,12 +16,6 @@ Public Class EserciziParte1Tests
         My_Settings.IntervalloScansione = 1
     End Sub
 
-    ''' <summary>The answer written in the list for the word the form shows (field 1 -> field 2).</summary>
-    Private Shared Function Risposta(ByVal File As String, ByVal Parola As String) As String
-        Dim Percorso As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", File & ".txt")
-        Return IO.File.ReadAllLines(Percorso).Select(Function(r) r.Split("#"c)).First(Function(c) c.Length > 2 AndAlso c(1) = Parola)(2)
-    End Function
-
     ''' <summary>Waits for the scan to reach the button with that caption (Nothing: Avanti) and confirms it.</summary>
     Private Shared Sub Scegli(ByVal Tastiera As Control, ByVal Testo As String)
         Dim Bottone As Control = Tastiera.Controls.Find("TableLayoutPanel1", True)(0).Controls.Cast(Of Control).First(Function(c) If(Testo Is Nothing, c.Name = "ButtonAvanti", c.Text = Testo AndAlso c.Visible))
@@ -64,11 +58,7 @@ Public Class EserciziParte1Tests
         SuThreadInterfaccia(Sub()
                                 Imposta()
                                 Dim Menu As FormMenuSuoniSimili = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
-                                Menu.Show()
-                                Attendi()
-                                Menu.Button1.PerformClick()
-                                Attendi()
-                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioDueLettere).Single()
+                                Dim Esercizio = Apri(Of formEsercizioDueLettere)(Menu, Menu.Button1)
                                 RispondiEdEsci(Esercizio, Esercizio.CtrlDueSintesiAvanti1, "SuoniSimili/bp", Ortografia.My.MyProject.Forms.FormMenuSuoniSimili)
                             End Sub)
     End Sub
@@ -78,11 +68,7 @@ Public Class EserciziParte1Tests
         SuThreadInterfaccia(Sub()
                                 Imposta()
                                 Dim Menu As FormMenuChiGhi = Ortografia.My.MyProject.Forms.FormMenuChiGhi
-                                Menu.Show()
-                                Attendi()
-                                Menu.Button1.PerformClick()
-                                Attendi()
-                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioDueGruppi1).Single()
+                                Dim Esercizio = Apri(Of formEsercizioDueGruppi1)(Menu, Menu.Button1)
                                 RispondiEdEsci(Esercizio, Esercizio.CtrlDueSintesiAvanti1, "due gruppi/CHICI", Ortografia.My.MyProject.Forms.FormMenuChiGhi)
                             End Sub)
     End Sub
@@ -92,11 +78,7 @@ Public Class EserciziParte1Tests
         SuThreadInterfaccia(Sub()
                                 Imposta()
                                 Dim Menu As FormMenuGruppi = Ortografia.My.MyProject.Forms.FormMenuGruppi
-                                Menu.Show()
-                                Attendi()
-                                Menu.Button9.PerformClick()
-                                Attendi()
-                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioDueGruppi2).Single()
+                                Dim Esercizio = Apri(Of formEsercizioDueGruppi2)(Menu, Menu.Button9)
                                 RispondiEdEsci(Esercizio, Esercizio.CtrlDueSintesiAvanti1, "due gruppi/Scascia", Ortografia.My.MyProject.Forms.FormMenuGruppi)
                             End Sub)
     End Sub
@@ -106,11 +88,7 @@ Public Class EserciziParte1Tests
         SuThreadInterfaccia(Sub()
                                 Imposta()
                                 Dim Menu As FormMenuGruppi = Ortografia.My.MyProject.Forms.FormMenuGruppi
-                                Menu.Show()
-                                Attendi()
-                                Menu.Button1.PerformClick()
-                                Attendi()
-                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioCinqueGruppi).Single()
+                                Dim Esercizio = Apri(Of formEsercizioCinqueGruppi)(Menu, Menu.Button1)
                                 RispondiEdEsci(Esercizio, Esercizio.CtrlCinqueSintesiAvanti1, "due gruppi/GN", Ortografia.My.MyProject.Forms.FormMenuGruppi)
                             End Sub)
     End Sub
@@ -157,15 +135,11 @@ Public Class EserciziParte1Tests
                                 Esercizio.UsaCasellaDiTestoToolStripMenuItem.PerformClick()
                                 Assert.True(Esercizio.TextBox1.Visible)
                                 Assert.All({"Button1", "Button2", "Button3", "Button4", "Button5"}, Sub(n) Assert.False(Esercizio.CtrlCinqueSintesiAvanti1.Controls.Find(n, True)(0).Visible))
-                                Dim Invio = Sub(Testo As String)
-                                                Esercizio.TextBox1.Text = Testo
-                                                GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Esercizio.TextBox1, {New KeyEventArgs(Keys.Enter)})
-                                            End Sub
-                                Invio("  ")
+                                Scrivi(Esercizio.TextBox1, "  ")
                                 Assert.Equal(0, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati + Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
-                                Invio("gx")
+                                Scrivi(Esercizio.TextBox1, "gx")
                                 Assert.Equal(1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati)
-                                Invio(Risposta("due gruppi/GN", Esercizio.LabelParola.Text).ToUpper)
+                                Scrivi(Esercizio.TextBox1, Risposta("due gruppi/GN", Esercizio.LabelParola.Text).ToUpper)
                                 Assert.Equal(1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
                                 Assert.False(Esercizio.TextBox1.Enabled)
                             End Sub)

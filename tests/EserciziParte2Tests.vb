@@ -16,22 +16,6 @@ Public Class EserciziParte2Tests
         My_Settings.IntervalloScansione = 40
     End Sub
 
-    ''' <summary>Shows the menu, clicks its button and returns the exercise form that opened.</summary>
-    Private Shared Function Apri(Of T As Form)(ByVal Menu As Form, ByVal Bottone As Button) As T
-        Menu.Show()
-        Attendi()
-        Bottone.PerformClick()
-        Attendi()
-        Assert.True(Menu.IsDisposed)
-        Return Application.OpenForms.OfType(Of T).Single()
-    End Function
-
-    ''' <summary>The answer of the shown item, from the line of the list whose field 1 is the item.</summary>
-    Private Shared Function Risposta(ByVal Elenco As String, ByVal Voce As String, ByVal Campo As Integer) As String
-        Dim Percorso As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", Elenco & ".txt")
-        Return IO.File.ReadAllLines(Percorso).Select(Function(r) r.Split("#"c)).First(Function(c) c.Length > 2 AndAlso c(1) = Voce)(Campo)
-    End Function
-
     ''' <summary>
     ''' Two-button control: the highlight starts on Testo2 (index 1). Confirms the wrong choice,
     ''' then the right one, and checks both counts and the filled item.
@@ -67,8 +51,7 @@ Public Class EserciziParte2Tests
                                 PremiTasto(F.CtrlDueSintesiAvanti1, Keys.Space)
                                 F.UsaCasellaDiTestoToolStripMenuItem.PerformClick()
                                 Assert.True(F.TextBox1.Visible)
-                                F.TextBox1.Text = Risposta("doppie\b", F.LabelParola.Text, 2).ToUpper
-                                GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.TextBox1, {New KeyEventArgs(Keys.Enter)})
+                                Scrivi(F.TextBox1, Risposta("doppie\b", F.LabelParola.Text, 2).ToUpper)
                                 Assert.Equal(2, F.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
                                 Assert.DoesNotContain("__", F.LabelParola.Text)
                                 TornaAlMenu(Of FormMenuDoppie)(F.mnuEsci)

@@ -36,18 +36,46 @@ Public Module Interfaccia
 
     ''' <summary>Sends a key to the application as the message filters receive it.</summary>
     Public Sub PremiTasto(ByVal Destinatario As Control, ByVal Tasto As Keys)
-        Dim Giu As Message = Message.Create(Destinatario.Handle, &H100, New IntPtr(Tasto), IntPtr.Zero)
-        Dim Su As Message = Message.Create(Destinatario.Handle, &H101, New IntPtr(Tasto), IntPtr.Zero)
-        PassaAiFiltri(Giu)
-        PassaAiFiltri(Su)
+        MezzoTasto(Destinatario, Tasto, &H100)
+        MezzoTasto(Destinatario, Tasto, &H101)
     End Sub
 
-    Private Sub PassaAiFiltri(ByVal Messaggio As Message)
+    ''' <summary>Sends only the key's WM_KEYDOWN or WM_KEYUP to the message filters, as a held switch gives them.</summary>
+    Public Sub MezzoTasto(ByVal Destinatario As Control, ByVal Tasto As Keys, ByVal Messaggio As Integer)
+        Dim m As Message = Message.Create(Destinatario.Handle, Messaggio, New IntPtr(Tasto), IntPtr.Zero)
         Dim Filtri = GetType(Application).GetField("message_filters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         For Each Filtro As IMessageFilter In CType(Filtri.GetValue(Nothing), IEnumerable).Cast(Of IMessageFilter).ToList()
-            Filtro.PreFilterMessage(Messaggio)
+            Filtro.PreFilterMessage(m)
         Next
     End Sub
+
+    ''' <summary>A mouse click on the named button, which the keyboard controls answer on MouseUp.</summary>
+    Public Sub Clicca(ByVal Contenitore As Control, ByVal Nome As String)
+        Dim Pulsante As Control = Contenitore.Controls.Find(Nome, True).First()
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>Types in the text box and releases Enter on it, as the forms' KeyUp handlers receive it.</summary>
+    Public Sub Scrivi(ByVal Casella As TextBox, ByVal Testo As String)
+        Casella.Text = Testo
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Casella, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>The answer of the shown item: field Campo of the line of testi\Elenco.txt whose field 1 is the item.</summary>
+    Public Function Risposta(ByVal Elenco As String, ByVal Voce As String, Optional ByVal Campo As Integer = 2) As String
+        Dim Percorso As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", Elenco & ".txt")
+        Return IO.File.ReadAllLines(Percorso).Select(Function(r) r.Split("#"c)).First(Function(c) c.Length > 2 AndAlso c(1) = Voce)(Campo)
+    End Function
+
+    ''' <summary>Shows the menu, clicks its button and returns the exercise form that opened.</summary>
+    Public Function Apri(Of T As Form)(ByVal Menu As Form, ByVal Bottone As Button) As T
+        Menu.Show()
+        Attendi()
+        Bottone.PerformClick()
+        Attendi()
+        Assert.True(Menu.IsDisposed)
+        Return Application.OpenForms.OfType(Of T).Single()
+    End Function
 
 End Module
 

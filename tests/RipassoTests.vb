@@ -6,21 +6,6 @@ Imports Ortografia
 ''' </summary>
 Public Class RipassoTests
 
-    ' Field of the answer in each list: formEsercizioRipassoQuattroColonne reads field 4, the others field 2.
-    Private Shared Function Risposta(ByVal NomeFile As String, ByVal Parola As String, ByVal Campo As Integer) As String
-        For Each Riga As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", NomeFile & ".txt"))
-            Dim Campi() As String = Riga.Split("#"c)
-            If Campi(1) = Parola Then Return Campi(Campo)
-        Next
-        Throw New Exception("'" & Parola & "' non è in " & NomeFile)
-    End Function
-
-    ' Types in the text box and releases Enter on it, as the form's KeyUp handler receives it.
-    Private Shared Sub Scrivi(ByVal Casella As TextBox, ByVal Testo As String)
-        Casella.Text = Testo
-        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Casella, {New KeyEventArgs(Keys.Enter)})
-    End Sub
-
     Private Shared Function Casella(ByVal F As Form) As TextBox
         Return CType(F.Controls.Find("TextBox1", True)(0), TextBox)
     End Function
@@ -43,12 +28,6 @@ Public Class RipassoTests
         Return Application.OpenForms.Cast(Of Form).Single(Function(F) F.GetType() Is Menu.GetType())
     End Function
 
-    ' A mouse release on one of the keyboard control's buttons, as a click raises ClickSulPulsante.
-    Private Shared Sub Premi(ByVal F As Form, ByVal NomePulsante As String)
-        Dim Pulsante As Control = F.Controls.Find(NomePulsante, True)(0)
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-    End Sub
-
     Private Shared Sub Prepara(ByVal TipoInput As Integer)
         My_Settings.MinuscoloMaiuscoloCorsivo = 0
         My_Settings.UtilizzaSintesiVocale = True
@@ -58,21 +37,18 @@ Public Class RipassoTests
         Ortografia.My.MyProject.Forms.FormVoce.Show()
     End Sub
 
-    ' Right and wrong answers counted, Avanti to the next item, Esci to the menu.
+    ' Right and wrong answers counted, Avanti to the next item, Esci to the menu. Campo: the answer's field,
+    ' 4 for formEsercizioRipassoQuattroColonne, 2 for the others.
     Private Shared Sub Esercita(Of T As Form)(ByVal Menu As Form, ByVal Pulsante As Button, ByVal NomeFile As String, ByVal Campo As Integer)
-        Menu.Show()
-        Attendi()
-        Pulsante.PerformClick()
-        Attendi()
-        Dim Esercizio As Form = Application.OpenForms.OfType(Of T).Single()
+        Dim Esercizio As Form = Apri(Of T)(Menu, Pulsante)
         Dim Vuota As String = Parola(Esercizio)
-        Dim Giusta As String = Risposta(NomeFile, Vuota, Campo)
+        Dim Giusta As String = Risposta("Ripasso\" & NomeFile, Vuota, Campo)
         Scrivi(Casella(Esercizio), "x")
         Scrivi(Casella(Esercizio), Giusta.ToUpper)
         Assert.Equal(1, Conta(Esercizio).QuantiEsatti)
         Assert.Equal(1, Conta(Esercizio).QuantiErrati)
         Assert.Equal(Vuota.Replace("__", Giusta).ToLower, Parola(Esercizio))
-        Premi(Esercizio, "ButtonAvanti")
+        Clicca(Esercizio, "ButtonAvanti")
         Attendi()
         Assert.Contains("__", Parola(Esercizio))
         Assert.True(Casella(Esercizio).Enabled)
@@ -119,7 +95,7 @@ Public Class RipassoTests
             Assert.Contains("__", Riga.Split("#"c)(1))
             Assert.InRange(Riga.Split("#"c)(Campo).Length, 1, Casella(Esercizio).MaxLength)
         Next
-        Scrivi(Casella(Esercizio), Risposta(NomeFile, Parola(Esercizio), Campo))
+        Scrivi(Casella(Esercizio), Risposta("Ripasso\" & NomeFile, Parola(Esercizio), Campo))
         Assert.Equal(1, Conta(Esercizio).QuantiEsatti)
         Esci(Esercizio)
         Assert.True(MenuAperto(Menu).Visible)
@@ -144,19 +120,15 @@ Public Class RipassoTests
         SuThreadInterfaccia(Sub()
                                 Prepara(0)
                                 Dim Menu = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
-                                Menu.Show()
-                                Attendi()
-                                Menu.Button12.PerformClick()
-                                Attendi()
-                                Dim Esercizio = Application.OpenForms.OfType(Of formEsercizioRipassoDueColonne).Single()
+                                Dim Esercizio = Apri(Of formEsercizioRipassoDueColonne)(Menu, Menu.Button12)
                                 Scrivi(Esercizio.TextBox1, "")
                                 Assert.Equal(0, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati)
                                 Dim Viste As New List(Of String)
                                 Dim Righe As Integer = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", "RipassoSuoniSimili.txt")).Length
                                 For i As Integer = 0 To Righe
                                     Viste.Add(Esercizio.LabelParola.Text)
-                                    Scrivi(Esercizio.TextBox1, Risposta("RipassoSuoniSimili", Esercizio.LabelParola.Text, 2))
-                                    Premi(Esercizio, "ButtonAvanti")
+                                    Scrivi(Esercizio.TextBox1, Risposta("Ripasso\RipassoSuoniSimili", Esercizio.LabelParola.Text, 2))
+                                    Clicca(Esercizio, "ButtonAvanti")
                                 Next
                                 Assert.Equal(Righe, Viste.Take(Righe).Distinct().Count())
                                 Assert.Equal(Righe + 1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)

@@ -18,12 +18,6 @@ Public Class SchedeTests
         Return Archivio
     End Function
 
-    ''' <summary>A mouse click on a button of the on-screen keyboard, which answers on MouseUp.</summary>
-    Private Shared Sub Clicca(ByVal Esercizio As Form, ByVal Nome As String)
-        Dim Pulsante As Control = Esercizio.Controls.Find(Nome, True).First()
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-    End Sub
-
     <Fact>
     Public Sub SalvaPDF_scrive_i_conteggi_e_le_parole_svolte()
         Dim Archivio As String = Prepara()
@@ -35,8 +29,7 @@ Public Class SchedeTests
                                 Esercizio.Show()
                                 Attendi()
                                 ' Mouse: a click on the wrong letter, then on the right one.
-                                Dim Giusto As String = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "SuoniSimili", "bp.txt")).
-                                    Select(Function(r) r.Split("#"c)).First(Function(c) c.Length > 2 AndAlso c(1) = Esercizio.LabelParola.Text)(2).ToLower
+                                Dim Giusto As String = Risposta("SuoniSimili/bp", Esercizio.LabelParola.Text).ToLower
                                 Clicca(Esercizio, If(Giusto = "b", "Button2", "Button1"))
                                 Clicca(Esercizio, If(Giusto = "b", "Button1", "Button2"))
                                 Attendi()

@@ -9,70 +9,36 @@ Public Class TastiereTests
     ''' <summary>What a test needs to know of a control: its slots in order, Avanti's slot (-1: none), its texts.</summary>
     Private Class Tastiera
         Public Crea As Func(Of Control)
-        Public Aggancia As Action(Of Control, List(Of Integer), List(Of Integer))
         Public Slot As String()
         Public Avanti As Integer
         Public Testi As Integer
         Public Nascosti As Integer()
     End Class
 
-    Private Shared Function Descrivi(Of T As {Control, New})(ByVal Slot As String, ByVal Avanti As Integer, ByVal Testi As Integer, ByVal Nascosti As Integer(),
-                                                             ByVal Aggancia As Action(Of T, List(Of Integer), List(Of Integer))) As Tastiera
-        Return New Tastiera With {.Crea = Function() New T(), .Slot = Slot.Split(" "c), .Avanti = Avanti, .Testi = Testi, .Nascosti = Nascosti,
-                                  .Aggancia = Sub(c, Conf, Clic) Aggancia(CType(c, T), Conf, Clic)}
+    Private Shared Function Descrivi(Of T As {Control, New})(ByVal Slot As String, ByVal Avanti As Integer, ByVal Testi As Integer, ByVal Nascosti As Integer()) As Tastiera
+        Return New Tastiera With {.Crea = Function() New T(), .Slot = Slot.Split(" "c), .Avanti = Avanti, .Testi = Testi, .Nascosti = Nascosti}
     End Function
 
     Private Const Due As String = "Button1 Button2 ButtonParlaSintesi ButtonAvanti"
     Private Const Tre As String = "Button1 Button2 Button3 ButtonParlaSintesi ButtonAvanti"
     Private Shared ReadOnly Tastiere As New Dictionary(Of String, Tastiera) From {
-        {"CtrlDueSintesiAvanti", Descrivi(Of CtrlDueSintesiAvanti)(Due, 3, 2, {0, 1}, Sub(k, Conf, Clic)
-                                                                                           AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                           AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                       End Sub)},
-        {"CtrlDueLargheSintesiAvanti", Descrivi(Of CtrlDueLargheSintesiAvanti)(Due, 3, 2, {0, 1}, Sub(k, Conf, Clic)
-                                                                                                     AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                                     AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                                 End Sub)},
-        {"CtrltreSintesiAvanti", Descrivi(Of CtrltreSintesiAvanti)(Tre, 4, 3, {0, 1, 2}, Sub(k, Conf, Clic)
-                                                                                             AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                             AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                         End Sub)},
-        {"CtrltreLargheSintesiAvanti", Descrivi(Of CtrltreLargheSintesiAvanti)(Tre, 4, 3, {0, 1, 2}, Sub(k, Conf, Clic)
-                                                                                                         AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                                         AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                                     End Sub)},
-        {"CtrlTreLargheBassoSintesiAvanti", Descrivi(Of CtrlTreLargheBassoSintesiAvanti)(Tre, 4, 3, {0, 1, 2}, Sub(k, Conf, Clic)
-                                                                                                                   AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                                                   AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                                               End Sub)},
-        {"CtrlCinqueSintesiAvanti", Descrivi(Of CtrlCinqueSintesiAvanti)("Button1 Button2 Button3 Button4 Button5 ButtonParlaSintesi ButtonAvanti", 6, 5, {0, 1, 2},
-                                                                         Sub(k, Conf, Clic)
-                                                                             AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                             AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                         End Sub)},
-        {"CtrlSeiSintesiAvanti", Descrivi(Of CtrlSeiSintesiAvanti)("Button1 Button2 Button3 Button4 Button5 Button6 ButtonParlaSintesi ButtonAvanti", 7, 6, {0, 1, 2},
-                                                                   Sub(k, Conf, Clic)
-                                                                       AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                       AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                   End Sub)},
-        {"CtrlOttoImmaginiAvanti", Descrivi(Of CtrlOttoImmaginiAvanti)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 ButtonParlaSintesi ButtonAvanti", 9, 8, {0, 1, 2},
-                                                                       Sub(k, Conf, Clic)
-                                                                           AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                           AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                       End Sub)},
-        {"CtrlSiNoSintesiAvanti", Descrivi(Of CtrlSiNoSintesiAvanti)("ButtonSi ButtonNo ButtonParlaSintesi ButtonAvanti", 3, 2, {0, 1}, Sub(k, Conf, Clic)
-                                                                                                                                    AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                                                                    AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                                                                End Sub)},
-        {"CtrlSoloNumeri", Descrivi(Of CtrlSoloNumeri)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 Button9 Button10", -1, 0, {}, Sub(k, Conf, Clic)
-                                                                                                                                                   AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                                                                                                                   AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                                                                                                                               End Sub)},
-        {"CtrlNumeri", Descrivi(Of CtrlNumeri)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 Button9 Button10 Button11 ButtonParlaSintesi ButtonConferma ButtonAvanti", 13, 0, {},
-                                               Sub(k, Conf, Clic)
-                                                   AddHandler k.PulsanteConfermato, Sub(i) Conf.Add(i)
-                                                   AddHandler k.ClickSulPulsante, Sub(i) Clic.Add(i)
-                                               End Sub)}}
+        {"CtrlDueSintesiAvanti", Descrivi(Of CtrlDueSintesiAvanti)(Due, 3, 2, {0, 1})},
+        {"CtrlDueLargheSintesiAvanti", Descrivi(Of CtrlDueLargheSintesiAvanti)(Due, 3, 2, {0, 1})},
+        {"CtrltreSintesiAvanti", Descrivi(Of CtrltreSintesiAvanti)(Tre, 4, 3, {0, 1, 2})},
+        {"CtrltreLargheSintesiAvanti", Descrivi(Of CtrltreLargheSintesiAvanti)(Tre, 4, 3, {0, 1, 2})},
+        {"CtrlTreLargheBassoSintesiAvanti", Descrivi(Of CtrlTreLargheBassoSintesiAvanti)(Tre, 4, 3, {0, 1, 2})},
+        {"CtrlCinqueSintesiAvanti", Descrivi(Of CtrlCinqueSintesiAvanti)("Button1 Button2 Button3 Button4 Button5 ButtonParlaSintesi ButtonAvanti", 6, 5, {0, 1, 2})},
+        {"CtrlSeiSintesiAvanti", Descrivi(Of CtrlSeiSintesiAvanti)("Button1 Button2 Button3 Button4 Button5 Button6 ButtonParlaSintesi ButtonAvanti", 7, 6, {0, 1, 2})},
+        {"CtrlOttoImmaginiAvanti", Descrivi(Of CtrlOttoImmaginiAvanti)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 ButtonParlaSintesi ButtonAvanti", 9, 8, {0, 1, 2})},
+        {"CtrlSiNoSintesiAvanti", Descrivi(Of CtrlSiNoSintesiAvanti)("ButtonSi ButtonNo ButtonParlaSintesi ButtonAvanti", 3, 2, {0, 1})},
+        {"CtrlSoloNumeri", Descrivi(Of CtrlSoloNumeri)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 Button9 Button10", -1, 0, {})},
+        {"CtrlNumeri", Descrivi(Of CtrlNumeri)("Button1 Button2 Button3 Button4 Button5 Button6 Button7 Button8 Button9 Button10 Button11 ButtonParlaSintesi ButtonConferma ButtonAvanti", 13, 0, {})}}
+
+    ''' <summary>Adds each index that the control's event (PulsanteConfermato or ClickSulPulsante) passes to the list.</summary>
+    Private Shared Sub Aggancia(ByVal c As Control, ByVal Evento As String, ByVal Indici As List(Of Integer))
+        Dim Descrittore = c.GetType().GetEvent(Evento)
+        Descrittore.AddEventHandler(c, [Delegate].CreateDelegate(Descrittore.EventHandlerType, Indici, "Add"))
+    End Sub
 
     Private Shared Function Pulsante(ByVal c As Control, ByVal Nome As String) As Button
         Return CType(c.Controls.Find(Nome, True)(0), Button)
@@ -98,18 +64,10 @@ Public Class TastiereTests
         Return i
     End Function
 
-    ''' <summary>Sends only the key's WM_KEYDOWN or WM_KEYUP to the message filters, as a held switch gives them.</summary>
-    Private Shared Sub MezzoTasto(ByVal c As Control, ByVal Tasto As Keys, ByVal Messaggio As Integer)
-        Dim m As Message = Message.Create(c.Handle, Messaggio, New IntPtr(Tasto), IntPtr.Zero)
-        Dim Filtri = GetType(Application).GetField("message_filters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        For Each Filtro As IMessageFilter In CType(Filtri.GetValue(Nothing), IEnumerable).Cast(Of IMessageFilter).ToList()
-            Filtro.PreFilterMessage(m)
-        Next
-    End Sub
-
     Private Shared Function Mostra(ByVal d As Tastiera, ByVal Conf As List(Of Integer), ByVal Clic As List(Of Integer)) As Control
         Dim c As Control = d.Crea()
-        d.Aggancia(c, Conf, Clic)
+        Aggancia(c, "PulsanteConfermato", Conf)
+        Aggancia(c, "ClickSulPulsante", Clic)
         Dim f As New Form With {.Width = 1300, .Height = 450}
         c.Dock = DockStyle.Fill
         f.Controls.Add(c)
@@ -155,7 +113,7 @@ Public Class TastiereTests
                                 PremiTasto(c, Keys.Return)
                                 Assert.Empty(Conf)
                                 For Each Nome In d.Slot
-                                    GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Pulsante(c, Nome), {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                    Clicca(c, Nome)
                                 Next
                                 Assert.Equal(Enumerable.Range(0, d.Slot.Length), Clic)
                                 Assert.Empty(Conf)
