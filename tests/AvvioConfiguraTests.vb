@@ -95,8 +95,11 @@ Public Class AvvioConfiguraTests
                             End Sub)
     End Sub
 
-    ''' <summary>The text drawn in that font, black on white, as the bitmap's bytes.</summary>
-    Private Shared Function Disegna(ByVal Testo As String, ByVal Carattere As Font) As Byte()
+    ''' <summary>
+    ''' The text drawn in that font, black on white, as the ink of each row: a letter whose capital
+    ''' stands a pixel left or right (Bebas Neue's t and T) counts the same, one of another height not.
+    ''' </summary>
+    Private Shared Function Disegna(ByVal Testo As String, ByVal Carattere As Font) As Integer()
         Using Figura As New Bitmap(1600, 300), g As Graphics = Graphics.FromImage(Figura)
             g.Clear(Color.White)
             g.DrawString(Testo, Carattere, Brushes.Black, 0, 0)
@@ -104,7 +107,7 @@ Public Class AvvioConfiguraTests
             Dim Pixel(Dati.Stride * Dati.Height - 1) As Byte
             Runtime.InteropServices.Marshal.Copy(Dati.Scan0, Pixel, 0, Pixel.Length)
             Figura.UnlockBits(Dati)
-            Return Pixel
+            Return Enumerable.Range(0, Dati.Height).Select(Function(y) Enumerable.Range(0, Dati.Width).Sum(Function(x) 255 - CInt(Pixel(y * Dati.Stride + x * 4)))).ToArray()
         End Using
     End Function
 

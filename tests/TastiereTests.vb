@@ -64,6 +64,15 @@ Public Class TastiereTests
         Return i
     End Function
 
+    ''' <summary>Waits, up to 5 s, for the scan to move the highlight off slot Da; returns the milliseconds it took.</summary>
+    Private Shared Function AttendiPasso(ByVal c As Control, ByVal d As Tastiera, ByVal Da As Integer) As Long
+        Dim Tempo As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        Do While Evidenziato(c, d) = Da And Tempo.ElapsedMilliseconds < 5000
+            Attendi(10)
+        Loop
+        Return Tempo.ElapsedMilliseconds
+    End Function
+
     Private Shared Function Mostra(ByVal d As Tastiera, ByVal Conf As List(Of Integer), ByVal Clic As List(Of Integer)) As Control
         Dim c As Control = d.Crea()
         Aggancia(c, "PulsanteConfermato", Conf)
@@ -156,21 +165,21 @@ Public Class TastiereTests
                                     Assert.Equal(0, Evidenziato(c, d))
                                 End If
 
-                                ' MonoTasto: a step every 3 x 250 ms; holding Space stops it, releasing confirms and restarts.
+                                ' MonoTasto: a step every 5 x 250 ms; holding Space stops it, releasing confirms and restarts.
                                 Conf.Clear()
                                 k.TipoInput = 3
-                                k.IntervalloScansione = 3
+                                k.IntervalloScansione = 5
                                 k.ImpostaControllo()
                                 Dim Primo As Integer = Evidenziato(c, d)
-                                Attendi(1100)
+                                Assert.InRange(AttendiPasso(c, d, Primo), 1150, 4999)
                                 Dim Tenuto As Integer = Seguente(c, d, Primo)
                                 Assert.Equal(Tenuto, Evidenziato(c, d))
                                 MezzoTasto(c, Keys.Space, &H100)
-                                Attendi(1000)
+                                Attendi(1500)
                                 Assert.Equal(Tenuto, Evidenziato(c, d))
                                 MezzoTasto(c, Keys.Space, &H101)
                                 Assert.Equal({Tenuto}, Conf)
-                                Attendi(1100)
+                                Assert.InRange(AttendiPasso(c, d, Tenuto), 1150, 4999)
                                 Assert.Equal(Seguente(c, d, Tenuto), Evidenziato(c, d))
                                 k.DisattivaScansioneAutomatica()
 
