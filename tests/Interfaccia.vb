@@ -20,8 +20,9 @@ Public Module Interfaccia
                                              End Try
                                          End Sub)
         Filo.SetApartmentState(Threading.ApartmentState.STA)
+        Filo.IsBackground = True
         Filo.Start()
-        Filo.Join()
+        Assert.True(Filo.Join(120000), "The interface thread hung for two minutes.")
         If Errore IsNot Nothing Then Throw New Exception(Errore.ToString, Errore)
     End Sub
 

@@ -135,4 +135,54 @@ Public Class RipassoTests
                             End Sub)
     End Sub
 
+    ' Speech off and the arrow keys: no button of the keyboard is usable until Avanti, so Enter counts only the typed answer.
+    <Fact>
+    Public Sub Senza_sintesi_con_la_tastiera_Invio_conta_solo_la_risposta_scritta()
+        SuThreadInterfaccia(Sub()
+                                Prepara(1)
+                                My_Settings.UtilizzaSintesiVocale = False
+                                Dim Menu = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
+                                Dim Esercizio = Apri(Of formEsercizioRipassoDueColonne)(Menu, Menu.Button12)
+                                ' Enter reaches the keyboard's key filter first, then the text box.
+                                Dim Invio = Sub(Testo As String)
+                                                Esercizio.TextBox1.Text = Testo
+                                                PremiTasto(Esercizio, Keys.Return)
+                                                If Esercizio.TextBox1.Enabled Then Scrivi(Esercizio.TextBox1, Testo)
+                                            End Sub
+                                Invio(Risposta("Ripasso\RipassoSuoniSimili", Esercizio.LabelParola.Text))
+                                Assert.Equal(1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
+                                Assert.Equal(0, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati)
+                                Invio("")
+                                Dim Vuota As String = Esercizio.LabelParola.Text
+                                Assert.Contains("__", Vuota)
+                                Invio("x")
+                                Assert.Equal(1, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiErrati)
+                                Assert.Equal(Vuota, Esercizio.LabelParola.Text)
+                            End Sub)
+    End Sub
+
+    ' A list longer than 201 items is answered to its end.
+    <Fact>
+    Public Sub Una_lista_di_oltre_201_voci_si_svolge_tutta()
+        Dim Percorso As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "Ripasso", "RipassoSuoniSimili.txt")
+        Dim Originale() As Byte = IO.File.ReadAllBytes(Percorso)
+        Dim Voce As String = IO.File.ReadAllLines(Percorso).First(Function(r) r.Trim <> "")
+        IO.File.WriteAllLines(Percorso, Enumerable.Repeat(Voce, 250))
+        Try
+            SuThreadInterfaccia(Sub()
+                                    Prepara(0)
+                                    My_Settings.UtilizzaSintesiVocale = False
+                                    Dim Menu = Ortografia.My.MyProject.Forms.FormMenuSuoniSimili
+                                    Dim Esercizio = Apri(Of formEsercizioRipassoDueColonne)(Menu, Menu.Button12)
+                                    For i As Integer = 1 To 250
+                                        Scrivi(Esercizio.TextBox1, Voce.Split("#"c)(2))
+                                        Clicca(Esercizio, "ButtonAvanti")
+                                    Next
+                                    Assert.Equal(250, Esercizio.CtrlEsattiErratiOrizzontale1.QuantiEsatti)
+                                End Sub)
+        Finally
+            IO.File.WriteAllBytes(Percorso, Originale)
+        End Try
+    End Sub
+
 End Class

@@ -22,6 +22,8 @@ Public Class SchedeTests
     Public Sub SalvaPDF_scrive_i_conteggi_e_le_parole_svolte()
         Dim Archivio As String = Prepara()
         Dim Svolta As String = ""
+        Dim Parole As Integer = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "testi", "SuoniSimili", "bp.txt")).Count(Function(r) r.Trim <> "")
+        Dim Foglio() As String = Nothing
         SuThreadInterfaccia(Sub()
                                 ModuloBase.QualeEsercizio = "b  p"
                                 ModuloBase.QualeMenu = "SuoniSimili"
@@ -35,13 +37,22 @@ Public Class SchedeTests
                                 Attendi()
                                 Svolta = Esercizio.LabelParola.Text
                                 Esercizio.SalvaPDFToolStripMenuItem.PerformClick()
+                                Assert.Empty(IO.Directory.GetFiles(Archivio, "*.txt"))
+                                ' The rest of the list right, then two words of the next round: the open sheet holds only these.
+                                For i = 1 To Parole + 2
+                                    If i > 1 Then Clicca(Esercizio, If(Risposta("SuoniSimili/bp", Esercizio.LabelParola.Text).ToLower = "b", "Button1", "Button2"))
+                                    Clicca(Esercizio, "ButtonAvanti")
+                                Next
+                                Esercizio.ApriFoglioOpenOfficeToolStripMenuItem.PerformClick()
+                                Foglio = IO.File.ReadAllLines(IO.Directory.GetFiles(Archivio, "b  p *.txt").Single())
                             End Sub)
         Dim Pdf As String = IO.Directory.GetFiles(Archivio, "b  p *.pdf").Single()
-        Assert.Empty(IO.Directory.GetFiles(Archivio, "*.txt"))
         Dim Testo As String = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Contains("Esatti: 1", Testo)
         Assert.Contains("Errati: 1", Testo)
         Assert.Contains(Svolta & " ( X )", Testo.Replace("   ", " "))
+        Assert.Contains("Esatti: " & (Parole + 2) & "    Errati: 1", Foglio)
+        Assert.DoesNotContain(Foglio, Function(r) r.Contains("( X )"))
     End Sub
 
     <Fact>

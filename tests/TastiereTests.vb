@@ -195,6 +195,16 @@ Public Class TastiereTests
                                         Assert.DoesNotContain(Evidenziato(c, d), d.Nascosti)
                                     Next
                                 End If
+
+                                ' With its form hidden no slot reads visible: the arrows leave the highlight where it was, Return confirms nothing.
+                                k.TipoInput = 1
+                                Dim Fermo As Integer = Evidenziato(c, d), Confermati As Integer = Conf.Count
+                                c.FindForm().Hide()
+                                PremiTasto(c, Keys.Right)
+                                PremiTasto(c, Keys.Left)
+                                PremiTasto(c, Keys.Return)
+                                Assert.Equal(Fermo, Evidenziato(c, d))
+                                Assert.Equal(Confermati, Conf.Count)
                             End Sub)
     End Sub
 
@@ -249,6 +259,23 @@ Public Class TastiereTests
                                     PremiTasto(c, Keys.Return)
                                     Assert.Equal(9, Evidenziato(c, d))
                                     Assert.Equal({7}, Conf)
+                                    ' Avanti turned on while disabled takes the highlight, so it is what is confirmed once enabled.
+                                    If d.Avanti >= 0 Then
+                                        k.AttivaAvanti()
+                                        k.TastieraDisabilitata = False
+                                        PremiTasto(c, Keys.Return)
+                                        Assert.Equal({7, d.Avanti}, Conf)
+                                        k.DisattivaAvanti()
+                                        k.TastieraDisabilitata = True
+                                    End If
+                                    ' A switch pressed while disabled leaves the single-switch scan running once enabled.
+                                    k.TipoInput = 3
+                                    k.IntervalloScansione = 1
+                                    k.ImpostaControllo()
+                                    Dim Fermo As Integer = Evidenziato(c, d)
+                                    PremiTasto(c, Keys.Space)
+                                    k.TastieraDisabilitata = False
+                                    Assert.InRange(AttendiPasso(c, d, Fermo), 0, 4999)
                                 End Sub)
         Next
     End Sub

@@ -251,12 +251,13 @@ Public Class CtrlCinqueSintesiAvanti
         'Imposta nuovamente il colore normale del pulsante precedentemente selezionato
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         'Cerca il pulsante successivo da evidenziare, saltando eventuali pulsanti disabilitati
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop While (Not (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible))
+        Loop While (Not (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)) And m_PulsanteControlloSelezionato <> Inizio
         'Imposta il colore del pulsante, per indicare quale è attivato
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
@@ -265,12 +266,13 @@ Public Class CtrlCinqueSintesiAvanti
         'Imposta nuovamente il colore normale del pulsante precedentemente selezionato
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         'Cerca il pulsante precedente da evidenziare, saltando eventuali pulsanti disabilitati
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
-        Loop While (Not (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible))
+        Loop While (Not (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)) And m_PulsanteControlloSelezionato <> Inizio
         'Imposta il colore del pulsante, per indicare quale è attivato
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
@@ -334,13 +336,16 @@ Public Class CtrlCinqueSintesiAvanti
     End Sub
 
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         ' The hook is system-wide, so keys are ignored when the mouse is the chosen input.
         If m_TipoInput = TipologiaInput.Mouse Then Exit Sub
         If m_TipoInput = TipologiaInput.BiTasto Then
             'Fa avanzare la scansione del pulsante spaziatrice o Enter
             If AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
                 ' In two-switch mode space moves the highlight and Enter confirms.
@@ -348,7 +353,7 @@ Public Class CtrlCinqueSintesiAvanti
                     CasellaADestra()
                 End If
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
         End If
@@ -356,7 +361,7 @@ Public Class CtrlCinqueSintesiAvanti
         If m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
                 'Conferma la selezione del pulsante evidenziato
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 ' Scanning resumes from the button just confirmed.
                 TimerScansione.Start()
             End If
@@ -371,7 +376,7 @@ Public Class CtrlCinqueSintesiAvanti
             End If
             If Key = Keys.Return Then
                 'Conferma la selezione del pulsante evidenziato
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

@@ -218,14 +218,15 @@ Public Class CtrlDueLargheSintesiAvanti
 
     Public Sub CasellaADestra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante     'rimetto lo sfondo originale al pulsante appena cliccato
-        ' At least one button must be enabled and visible, or this loop never ends. Disabled and
-        ' hidden buttons are skipped.
+        ' Disabled and hidden buttons are skipped. With none enabled and visible (Visible reads
+        ' False while the form is hidden), the search stops back on the button it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             ' Wraps forward, for example from 3 back to 0.
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then m_PulsanteControlloSelezionato = 0
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione 'evidenzio il nuovo bottone attivo
 
     End Sub
@@ -233,12 +234,13 @@ Public Class CtrlDueLargheSintesiAvanti
     Public Sub CasellaASinistra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante     'rimetto lo sfondo originale al pulsante appena cliccato
 
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             ' Wraps backward, for example from 0 to 3.
             If m_PulsanteControlloSelezionato < 0 Then m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione 'evidenzio il nuovo bottone attivo
     End Sub
 
@@ -298,23 +300,26 @@ Public Class CtrlDueLargheSintesiAvanti
     ''' Key names are compared in lower case: "space", "left", "right"; Return by its code (Mono names it Enter).
     ''' </summary>
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.Mouse Then Exit Sub
 
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.BiTasto Then
             If AvantiAttivo Then
                 ' Once only the next button is enabled, either key confirms. Exit Sub keeps space
                 ' from also moving the highlight.
-                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return Or Key.ToString.ToLower = "space") And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 Exit Sub
             Else
                 If Key.ToString.ToLower = "space" Then CasellaADestra()
-                If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
 
         End If
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 ' Restarting keeps the current index, so the scan resumes from the confirmed
                 ' button.
                 TimerScansione.Start()
@@ -324,7 +329,7 @@ Public Class CtrlDueLargheSintesiAvanti
         If m_TipoInput = CtrlDueLargheSintesiAvanti.TipologiaInput.Tastiera Then
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
-            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
 
 

@@ -221,13 +221,13 @@ Public Class CtrlDueSintesiAvanti
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
 
-        ' The index always moves at least one step and wraps around. It stops only on a button
-        ' that is both enabled and visible, so at least one such button must exist or this
-        ' loop never ends.
+        ' The index always moves at least one step and wraps around. It stops on a button that
+        ' is both enabled and visible, or, when there is none, back on the one it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then m_PulsanteControlloSelezionato = 0
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
 
@@ -238,10 +238,11 @@ Public Class CtrlDueSintesiAvanti
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
 
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             If m_PulsanteControlloSelezionato < 0 Then m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
 
@@ -310,6 +311,9 @@ Public Class CtrlDueSintesiAvanti
     End Sub
 
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
 
         If m_TipoInput = TipologiaInput.Mouse Then Exit Sub 'non si gestisce da qui
 
@@ -320,14 +324,14 @@ Public Class CtrlDueSintesiAvanti
             ' move the highlight in this case.
             If AvantiAttivo Then ' Con l'avanti è attivo, si è entrati in un sottomenu, con il tasto spazio non sposto la casella ma confermo la scelta
                 If (Key = Keys.Return Or Key.ToString.ToLower = "space") Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Exit Sub
                 End If
 
             Else
                 ' In two-switch mode, Space moves the highlight and Return confirms it.
                 If (Key.ToString.ToLower = "space") Then CasellaADestra()
-                If (Key = Keys.Return) Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
 
             End If
         End If
@@ -336,7 +340,7 @@ Public Class CtrlDueSintesiAvanti
 
             If (Key.ToString.ToLower = "space") Then
 
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 ' The timer restarts on release, so the next step comes a full interval after
                 ' the key is let go.
                 TimerScansione.Start() ' On/Off della scansione automatica del timer quando è premuto il tasto spazio
@@ -349,7 +353,7 @@ Public Class CtrlDueSintesiAvanti
             ' la gestione degli eventi è interna al controllo
             If (Key.ToString.ToLower = "right") Then CasellaADestra()
             If (Key.ToString.ToLower = "left") Then CasellaASinistra()
-            If (Key = Keys.Return) Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
 
         End If
 

@@ -196,8 +196,11 @@ Public Class CtrlOttoImmaginiAvanti
         Set(ByVal Value As String)
             m_NomeImmagine(NumTmp) = Value
             ' The name is stored before loading. If the file is missing or not an image, FromFile
-            ' throws, and the old image stays with the new name.
+            ' throws, and the old image stays with the new name. Else the old one is disposed,
+            ' which lets go of its file.
+            Dim Precedente As Image = PulsantiTastiera(NumTmp).Image
             PulsantiTastiera(NumTmp).Image = Image.FromFile(m_NomeImmagine(NumTmp))
+            If Precedente IsNot Nothing Then Precedente.Dispose()
         End Set
     End Property
     Public WriteOnly Property Testo(ByVal NumTmp As Integer) As String
@@ -243,24 +246,26 @@ Public Class CtrlOttoImmaginiAvanti
     End Sub
     Public Sub CasellaADestra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
-        ' The search wraps from 9 to 0 and stops only on a button that is both enabled and
-        ' visible. At least one such button must exist, or the loop never ends.
+        ' The search wraps from 9 to 0 and stops on a button that is both enabled and visible,
+        ' or, when there is none, back on the one it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato += 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)
+        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible) Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
     Public Sub CasellaASinistra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato -= 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
-        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)
+        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible) Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
@@ -273,12 +278,15 @@ Public Class CtrlOttoImmaginiAvanti
         End If
     End Sub
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         If m_TipoInput = TipologiaInput.Mouse Then Exit Sub
         If m_TipoInput = TipologiaInput.BiTasto Then
             ' While next is active it is the only selectable button, so either key confirms it.
             If AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Return
                 End If
             Else
@@ -287,7 +295,7 @@ Public Class CtrlOttoImmaginiAvanti
                     CasellaADestra()
                 End If
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                     Exit Sub
                 End If
             End If
@@ -296,14 +304,14 @@ Public Class CtrlOttoImmaginiAvanti
         ' comes one full interval later.
         If m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 TimerScansione.Start()
             End If
         End If
         If m_TipoInput = TipologiaInput.Tastiera Then
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
-            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
     End Sub
 

@@ -258,31 +258,33 @@ Public Class CtrlSeiSintesiAvanti
     End Sub
 
     ''' <summary>
-    ''' At least one button must be enabled and visible, or this loop never ends. The search wraps
-    ''' from 7 to 0.
+    ''' The search wraps from 7 to 0 and stops on a button that is enabled and visible, or, when
+    ''' there is none, back on the one it started from.
     ''' </summary>
     Public Sub CasellaADestra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         ' Only BackColor is reset here, so the text colour set by ImpostaControllo stays on the
         ' previously highlighted button.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
     Public Sub CasellaASinistra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             If m_PulsanteControlloSelezionato < 0 Then
                 ' The search wraps from 0 to 7.
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
@@ -351,18 +353,21 @@ Public Class CtrlSeiSintesiAvanti
     End Sub
 
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         If m_TipoInput = CtrlSeiSintesiAvanti.TipologiaInput.Mouse Then Exit Sub
         If m_TipoInput = CtrlSeiSintesiAvanti.TipologiaInput.BiTasto Then
             ' While next is active it is the only selectable button, so either key confirms it.
             If AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
                 ' Space steps the highlight and Return confirms it.
                 If Key.ToString.ToLower = "space" Then CasellaADestra()
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
         End If
@@ -370,7 +375,7 @@ Public Class CtrlSeiSintesiAvanti
             If Key.ToString.ToLower = "space" Then
                 ' The confirmation goes out before the scan restarts, so the selection is the
                 ' button highlighted while the switch was held.
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 TimerScansione.Start()
             End If
         End If
@@ -378,7 +383,7 @@ Public Class CtrlSeiSintesiAvanti
             If Key.ToString.ToLower = "right" Then CasellaADestra()
             If Key.ToString.ToLower = "left" Then CasellaASinistra()
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

@@ -224,8 +224,9 @@ Public Class CtrlSiNoSintesiAvanti
     Public Sub CasellaADestra()
         'togli il color scansione al controllo corrente
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
-        ' At least one button must be enabled and visible, since the loop only stops on such a
-        ' button.
+        ' The loop stops on a button that is enabled and visible, or, when there is none, back on
+        ' the one it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato += 1
             'se ho scansito tutti i pulsanti vai in testa
@@ -233,7 +234,7 @@ Public Class CtrlSiNoSintesiAvanti
                 m_PulsanteControlloSelezionato = 0
             End If
             'scandisci la tastiera fino al prossimo tasto visibile ed attivo
-        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)
+        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible) Or m_PulsanteControlloSelezionato = Inizio
         'assegna il color scansione sul nuovo controllo
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
 
@@ -242,6 +243,7 @@ Public Class CtrlSiNoSintesiAvanti
         'togli il color scansione al controllo corrente
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         ' Same precondition as CasellaADestra: the loop only stops on an enabled, visible button.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato -= 1
             'se ho scansito tutti i pulsanti vai in coda
@@ -249,7 +251,7 @@ Public Class CtrlSiNoSintesiAvanti
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
             'scandisci la tastiera fino al prossimo tasto visibile ed attivo
-        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible)
+        Loop Until (PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible) Or m_PulsanteControlloSelezionato = Inizio
         'assegna il color scansione sul nuovo controllo
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
@@ -273,6 +275,9 @@ Public Class CtrlSiNoSintesiAvanti
     ''' permette l'utilizzo del controllo da tastiera
     ''' </summary>
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         If m_TipoInput = TipologiaInput.Mouse Then Exit Sub
 
         'la barra pulsante pilota la selezione
@@ -281,7 +286,7 @@ Public Class CtrlSiNoSintesiAvanti
                 ' While the next button is active, Space also confirms, since the selection has
                 ' nothing else to move to.
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
             Else
@@ -289,7 +294,7 @@ Public Class CtrlSiNoSintesiAvanti
                     CasellaADestra()
                 End If
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
 
@@ -297,7 +302,7 @@ Public Class CtrlSiNoSintesiAvanti
         'la barra pulsante suggerisce il controllo da selezionare e la scansione è automatica
         If m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 ' Scanning resumes from the button just confirmed.
                 TimerScansione.Start()
             End If
@@ -312,7 +317,7 @@ Public Class CtrlSiNoSintesiAvanti
             End If
             If Key = Keys.Return Then
 
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

@@ -164,14 +164,15 @@ Public Class CtrlSoloNumeri
         End If
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         ' Stepping right follows the screen order, because 0 is in the last column: 1, 2 … 9, 0,
-        ' then back to 1. At least one button must be enabled and visible or this loop never ends.
-        ' Visible also reads False while the control itself is hidden.
+        ' then back to 1. With no button enabled and visible the search stops back where it
+        ' started. Visible also reads False while the control itself is hidden.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
     Public Sub CasellaASinistra()
@@ -180,17 +181,19 @@ Public Class CtrlSoloNumeri
         End If
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
         ' Same rule as CasellaADestra, stepping left and wrapping from 0 to 9.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
     Private Sub MioHookTastiera_KeyDown(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyDown
+        If m_TastieraDisabilitata Then Exit Sub
         If m_TipoInput <> TipologiaInput.MonoTasto Then Exit Sub
 
         'gestione automa: al premere blocco il timer
@@ -199,8 +202,10 @@ Public Class CtrlSoloNumeri
         End If
     End Sub
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
-        ' KeyDown does not check this flag. In MonoTasto, a Space press while disabled stops the
-        ' timer, and only AttivaScansioneAutomatica or ImpostaControllo starts it again.
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        ' KeyDown checks this flag too, so a Space press while disabled leaves the timer running.
         If m_TastieraDisabilitata Then
             Exit Sub
         End If
@@ -214,7 +219,7 @@ Public Class CtrlSoloNumeri
                 Call CasellaADestra()
             End If
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
         'gestione Automa
@@ -222,7 +227,7 @@ Public Class CtrlSoloNumeri
             If Key.ToString.ToLower = "space" Then
                 ' Confirm first, then restart the timer, so the next step comes a full interval
                 ' after the release.
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato) 'clicco il pulsante selezionato
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato) 'clicco il pulsante selezionato
                 TimerScansione.Start()
             End If
         End If
@@ -235,7 +240,7 @@ Public Class CtrlSoloNumeri
                 Call CasellaASinistra()
             End If
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

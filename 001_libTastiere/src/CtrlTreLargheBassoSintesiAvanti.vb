@@ -233,23 +233,25 @@ Public Class CtrlTreLargheBassoSintesiAvanti
     ''' </summary>
     Public Sub CasellaADestra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato += 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
     Public Sub CasellaASinistra()
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato -= 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
@@ -308,24 +310,27 @@ Public Class CtrlTreLargheBassoSintesiAvanti
     ''' AvantiAttivo is true and space confirms as well.
     ''' </summary>
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         If m_TipoInput = TipologiaInput.Mouse Then Return
         If m_TipoInput = TipologiaInput.BiTasto Then
             If AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             Else
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
         End If
         If m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 TimerScansione.Start()
             End If
         End If
@@ -337,7 +342,7 @@ Public Class CtrlTreLargheBassoSintesiAvanti
                 CasellaASinistra()
             End If
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

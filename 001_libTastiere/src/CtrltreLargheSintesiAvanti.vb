@@ -244,28 +244,30 @@ Public Class CtrltreLargheSintesiAvanti
     End Sub
     Public Sub CasellaADestra()
         Me.PulsantiTastiera(Me.m_PulsanteControlloSelezionato).BackColor = Me.m_ColorePulsante
-        ' The loop stops only on a button that is both enabled and visible. If text buttons, the
-        ' speech button and Avanti are all hidden or disabled at once, it never ends. Keep at
-        ' least one reachable.
+        ' The loop stops on a button that is both enabled and visible. If text buttons, the
+        ' speech button and Avanti are all hidden or disabled at once, it stops back on the
+        ' button it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             Me.m_PulsanteControlloSelezionato += 1
             If Me.m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 Me.m_PulsanteControlloSelezionato = 0
             End If
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And Me.PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And Me.PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         Me.PulsantiTastiera(Me.m_PulsanteControlloSelezionato).BackColor = Me.m_ColoreScansione
     End Sub
 
     Public Sub CasellaASinistra()
         Me.PulsantiTastiera(Me.m_PulsanteControlloSelezionato).BackColor = Me.m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             Me.m_PulsanteControlloSelezionato -= 1
             If Me.m_PulsanteControlloSelezionato < 0 Then
                 Me.m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         Me.PulsantiTastiera(Me.m_PulsanteControlloSelezionato).BackColor = Me.m_ColoreScansione
     End Sub
 
@@ -311,6 +313,9 @@ Public Class CtrltreLargheSintesiAvanti
         End If
     End Sub
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
         '***************************************************************************************************
         '******************** GESTIONE INPUT DA TASTIERA ***************************************************
         '***************************************************************************************************
@@ -321,7 +326,7 @@ Public Class CtrltreLargheSintesiAvanti
             ' and both keys confirm it.
             If AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
             Else
@@ -331,7 +336,7 @@ Public Class CtrltreLargheSintesiAvanti
 
 
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
 
@@ -339,7 +344,7 @@ Public Class CtrltreLargheSintesiAvanti
 
         If Me.m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower() = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 ' Start after the confirm restarts a full interval, so the next move comes one
                 ' interval after release.
                 TimerScansione.Start()
@@ -355,7 +360,7 @@ Public Class CtrltreLargheSintesiAvanti
                 CasellaASinistra()
             End If
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
     End Sub

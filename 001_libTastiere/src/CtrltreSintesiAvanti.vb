@@ -237,15 +237,16 @@ Public Class CtrltreSintesiAvanti
     Public Sub CasellaADestra()
         'FA SCORRERE IL CURSORE LUNGO I PULSANTI ABILITATI IN UNA DIREZIONE
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
-        ' At least one button must be both enabled and visible before this loop runs, otherwise it
-        ' never ends. The same holds for CasellaASinistra. Hidden buttons, such as the speech
-        ' button when UsaSintesiVocale is False, are skipped.
+        ' The loop stops on a button that is both enabled and visible, or, when there is none,
+        ' back on the one it started from; so does CasellaASinistra. Hidden buttons, such as the
+        ' speech button when UsaSintesiVocale is False, are skipped.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato + 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         ' Only the back color moves with the highlight. The text color set by ImpostaControllo
         ' stays on the first highlighted button.
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
@@ -254,12 +255,13 @@ Public Class CtrltreSintesiAvanti
     Public Sub CasellaASinistra()
         'FA SCORRERE IL CURSORE LUNGO I PULSANTI ABILITATI IN UNA DIREZIONE
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato = m_PulsanteControlloSelezionato - 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled = True And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible = True Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
@@ -310,6 +312,9 @@ Public Class CtrltreSintesiAvanti
 
 
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
 
         'HO ALCUNI TASTI PREFISSATI PER QUANTO RIGUARDA I SINGOLI TIPI DI INPUT:
         'TASTIERA: FRECCE DIREZIONALI + INVIO 
@@ -324,13 +329,13 @@ Public Class CtrltreSintesiAvanti
             ' Here only Avanti is enabled, so space confirms the current button instead of moving.
             ' Exit Sub keeps the space key from reaching the move below.
             If AvantiAttivo Then
-                If Key = Keys.Return Or Key.ToString.ToLower = "space" Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return Or Key.ToString.ToLower = "space") And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 Exit Sub
             Else
                 If Key.ToString.ToLower = "space" Then
                     CasellaADestra()
                 End If
-                If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
 
@@ -339,7 +344,7 @@ Public Class CtrltreSintesiAvanti
             If Key.ToString.ToLower = "space" Then
                 ' The confirmation is raised before the timer restarts, so the reported index is
                 ' the button the user saw highlighted.
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 TimerScansione.Start()
             End If
         End If
@@ -354,7 +359,7 @@ Public Class CtrltreSintesiAvanti
             If Key.ToString.ToLower = "left" Then
                 CasellaASinistra()
             End If
-            If Key = Keys.Return Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+            If (Key = Keys.Return) And Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
         End If
     End Sub
 

@@ -264,26 +264,27 @@ Public Class CtrlNumeri
 #Region "Gestione della Scansione"
     Private Sub TimerScansione_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerScansione.Tick
 
+        ' While disabled, the highlight does not move, whether the call comes from a key (KeyUp
+        ' ignores it) or a timer tick. AttivaAvanti and DisattivaAvanti still move it off the
+        ' buttons they disable.
+        If m_TastieraDisabilitata Then Exit Sub
         Me.CasellaADestra()
 
     End Sub
 
     Public Sub CasellaADestra()
 
-        ' While disabled, the highlight does not move, whether the call comes from a key or a
-        ' timer tick.
-        If m_TastieraDisabilitata Then Exit Sub
-
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
 
-        ' Steps right past disabled or hidden buttons, wrapping from 13 back to 0. At least one
-        ' button must be both enabled and visible, or this loop never exits.
+        ' Steps right past disabled or hidden buttons, wrapping from 13 back to 0. With no button
+        ' both enabled and visible, it stops back on the one it started from.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato += 1
             If m_PulsanteControlloSelezionato > PulsantiTastiera.Length - 1 Then
                 m_PulsanteControlloSelezionato = 0
             End If
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
 
@@ -294,15 +295,15 @@ Public Class CtrlNumeri
 
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColorePulsante
 
-        ' Mirror of CasellaADestra, wrapping from 0 to 13. The same rule holds: some button must
-        ' be enabled and visible.
+        ' Mirror of CasellaADestra, wrapping from 0 to 13, with the same stop.
+        Dim Inizio As Integer = m_PulsanteControlloSelezionato
         Do
             m_PulsanteControlloSelezionato -= 1
             If m_PulsanteControlloSelezionato < 0 Then
                 m_PulsanteControlloSelezionato = PulsantiTastiera.Length - 1
             End If
 
-        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
+        Loop Until PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible Or m_PulsanteControlloSelezionato = Inizio
         PulsantiTastiera(m_PulsanteControlloSelezionato).BackColor = m_ColoreScansione
     End Sub
 
@@ -312,6 +313,7 @@ Public Class CtrlNumeri
     Private Sub MioHookTastiera_KeyDown(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyDown
         ' In single-switch mode, holding space freezes the scan. KeyUp then confirms the
         ' highlighted button and restarts the timer.
+        If m_TastieraDisabilitata Then Exit Sub
         If m_TipoInput <> TipologiaInput.MonoTasto Then Exit Sub
         If Key.ToString.ToLower = "space" Then
             TimerScansione.Stop()
@@ -320,6 +322,9 @@ Public Class CtrlNumeri
 
 
     Private Sub MioHookTastiera_KeyUp(ByVal Key As System.Windows.Forms.Keys) Handles MioHookTastiera.KeyUp
+        ' Only a button that is enabled and visible is confirmed: with none such, the highlight
+        ' rests on one that is not.
+        Dim Confermabile As Boolean = PulsantiTastiera(m_PulsanteControlloSelezionato).Enabled And PulsantiTastiera(m_PulsanteControlloSelezionato).Visible
 
 
         If m_TastieraDisabilitata Then Exit Sub
@@ -331,7 +336,7 @@ Public Class CtrlNumeri
             ' highlight onto Avanti.
             If Me.AvantiAttivo Then
                 If Key = Keys.Return Or Key.ToString.ToLower = "space" Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
                 Exit Sub
             Else
@@ -341,7 +346,7 @@ Public Class CtrlNumeri
                 End If
 
                 If Key = Keys.Return Then
-                    RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                    If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 End If
             End If
 
@@ -349,7 +354,7 @@ Public Class CtrlNumeri
 
         If m_TipoInput = TipologiaInput.MonoTasto Then
             If Key.ToString.ToLower = "space" Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
                 TimerScansione.Start()
             End If
         End If
@@ -364,7 +369,7 @@ Public Class CtrlNumeri
             End If
 
             If Key = Keys.Return Then
-                RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
+                If Confermabile Then RaiseEvent PulsanteConfermato(m_PulsanteControlloSelezionato)
             End If
         End If
 

@@ -6,8 +6,8 @@ Friend Class formEsercizioDueLettere
     Private ParolaCorrente As Integer = 0
 
     ''' <summary>
-    ''' Indexed by ParolaCorrente, so it has room for 201 words. Column 0 holds the word completed
-    ''' correctly. Column 1 gets one "X" per wrong attempt.
+    ''' Indexed by ParolaCorrente, one row per row of ElencoParole, emptied on each load. Column 0
+    ''' holds the word completed correctly. Column 1 gets one "X" per wrong attempt.
     ''' </summary>
     Private ListaParoleCompletate(200, 1) As String
 
@@ -202,6 +202,7 @@ Friend Class formEsercizioDueLettere
         ' The upper bound NumParole gives NumParole + 1 rows, so one row stays empty. For example,
         ' 3 lines give 4 rows, and GeneraEsercizio skips the empty one.
         ReDim ElencoParole(NumParole, 1)
+        ReDim ListaParoleCompletate(NumParole, 1)
         Dim IndiceProgressivo As Integer
         Dim NumeroCaricato As Integer
 

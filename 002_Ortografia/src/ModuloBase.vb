@@ -62,7 +62,7 @@ Module ModuloBase
 
                 ' Only direct children are visited, not controls nested inside them.
                 For Each NomeControllo In QualeForm.Controls
-                    NomeControllo.Cursor = New Cursor("Bigmaus.cur")
+                    NomeControllo.Cursor = QualeForm.Cursor
                 Next
 
             End If

@@ -6,7 +6,7 @@ Class formEsercizioCinqueGruppi
     Private ParolaCorrente As Integer = 0
     ''' <summary>
     ''' Row index is ParolaCorrente. Column 0 gets the solved word and column 1 gets one "X" per
-    ''' wrong attempt. Rows run 0 to 200.
+    ''' wrong attempt. Each load gives it empty rows, one per row of ElencoParole.
     ''' </summary>
     Private ListaParoleCompletate(200, 1) As String
     ''' <summary>
@@ -136,6 +136,7 @@ Class formEsercizioCinqueGruppi
         ' This gives QuanteParole + 1 rows, one more than the words read. With 10 words there are
         ' 11 rows, Length is 22, and Length / 2 is 11.
         ReDim ElencoParole(QuanteParole, 1)
+        ReDim ListaParoleCompletate(QuanteParole, 1)
 
         ' Each source row goes to a random empty slot, and taken slots are retried. The extra last
         ' source row is empty, so one row of ElencoParole stays empty and GeneraEsercizio skips
@@ -203,8 +204,8 @@ Class formEsercizioCinqueGruppi
 
         ParolaCorrente = ParolaCorrente + 1
 
-        ' Past the last row the list is reloaded and reshuffled. The counters and
-        ' ListaParoleCompletate are not reset here.
+        ' Past the last row the list is reloaded and reshuffled, which empties
+        ' ListaParoleCompletate. The counters are not reset here.
         If ParolaCorrente > (ElencoParole.Length / 2 - 1) Then
             Call CaricaElenco()
             Exit Sub
@@ -413,7 +414,7 @@ Class formEsercizioCinqueGruppi
 
             ' The blank sheet prints the words with their gaps in the current shuffled order.
             ' Empty rows print as blank lines.
-            For c As Integer = 0 To ElencoParole.Length / 2
+            For c As Integer = 0 To ElencoParole.Length / 2 - 1
                 clsOO_Testo.ScriviTesto(ElencoParole(c, 0) & "", 0)
             Next
 

@@ -113,6 +113,7 @@ Friend Class formEsercizioDueGruppi1
         ' Length / 2 = 13, so the loop below runs over indices 0 to 12. The last Origine row
         ' copied is Nothing.
         ReDim ElencoParole(NumeroParoleTmp, 1)
+        ReDim ListaParoleCompletate(NumeroParoleTmp, 1)
 
         Dim TmpRnd As Integer
         For contatoreParole As Integer = 0 To (ElencoParole.Length / 2) - 1
@@ -453,8 +454,8 @@ Friend Class formEsercizioDueGruppi1
         CtrlDueSintesiAvanti1.AttivaAvanti()
         TextBox1.Enabled = False
         SuonoSi()
-        ' ListaParoleCompletate has rows 0 to 200 and is indexed by ParolaCorrente. Column 0 is
-        ' the completed word and column 1 holds the miss marks.
+        ' ListaParoleCompletate has a row per row of ElencoParole, indexed by ParolaCorrente.
+        ' Column 0 is the completed word and column 1 holds the miss marks.
         ListaParoleCompletate(ParolaCorrente, 0) = LabelParola.Text
 
     End Sub
@@ -484,7 +485,7 @@ Friend Class formEsercizioDueGruppi1
             End If
 
 
-            For Elemento As Integer = 0 To ElencoParole.Length / 2
+            For Elemento As Integer = 0 To ElencoParole.Length / 2 - 1
                 FraseConErrore = ElencoParole(Elemento, 0) & ""
                 ' A third underscore widens the blank the child fills in on the sheet.
                 FraseConErrore = FraseConErrore.Replace("__", "___")

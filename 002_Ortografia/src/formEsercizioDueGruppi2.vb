@@ -95,6 +95,7 @@ Friend Class formEsercizioDueGruppi2
         ' ReDim gives a+1 rows, so one row always stays empty, and GeneraEsercizio skips empty
         ' rows. For example, 3 lines give a=3 and 4 rows, so Length=8 and Length/2=4.
         ReDim ElencoParole(a, 1)
+        ReDim ListaParoleCompletate(a, 1)
         For i = 0 To ElencoParole.Length / 2 - 1
             ' Each entry goes into a random row that is still empty; Nothing counts as "" in the
             ' comparison, so an unused row is free.
@@ -389,8 +390,7 @@ LBLGeneraEsercizio:
         CtrlDueSintesiAvanti1.AttivaAvanti()
         TextBox1.Enabled = False
         SuonoSi()
-        ' The index is ParolaCorrente, so there are at most 201 rows before indexing overflows the
-        ' array.
+        ' The index is ParolaCorrente; CompletaCaricamento gives the array a row per word row.
         ListaParoleCompletate(ParolaCorrente, 0) = LabelParola.Text
     End Sub
     Public Sub RispostaErrata()
@@ -417,7 +417,7 @@ LBLGeneraEsercizio:
                 LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio)
             End If
 
-            For i = 0 To ElencoParole.Length / 2
+            For i = 0 To ElencoParole.Length / 2 - 1
                 ' Prefixing "" turns the empty row's Nothing into "" before Replace. The gap is
                 ' widened so that it can be written in on paper.
                 StringaTmp = "" & ElencoParole(i, 0)

@@ -5,8 +5,8 @@ Inherits System.Windows.Forms.Form
 
     Private ParolaCorrente As Integer = 0
     ''' <summary>
-    ''' Indexed by ParolaCorrente, rows 0 to 200. Column 0 holds the completed word, and column 1
-    ''' gets one "X" for each wrong attempt on that word.
+    ''' Indexed by ParolaCorrente, emptied and sized to the list on each load. Column 0 holds the
+    ''' completed word, and column 1 gets one "X" for each wrong attempt on that word.
     ''' </summary>
     Private ListaParoleCompletate(200, 1) As String
     Private ElencoParole(,) As String
@@ -105,6 +105,7 @@ Inherits System.Windows.Forms.Form
         Loop
         LetturaFile.Close()
         ReDim ElencoParole(ContaParole, 1)
+        ReDim ListaParoleCompletate(ContaParole, 1)
         ' The shuffle has exactly as many slots as entries, so each entry always finds a free row.
         ' ElencoParole has ContaParole + 1 rows; the extra entry, ParoleTmp(ContaParole, *), was
         ' never filled and lands as "" in a random row, which GeneraEsercizio skips. Example: 3
@@ -422,7 +423,7 @@ Inherits System.Windows.Forms.Form
             Else
                 LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio)
             End If
-            For i = 0 To Me.ElencoParole.Length / 2
+            For i = 0 To Me.ElencoParole.Length / 2 - 1
                 Riga1 = ElencoParole(i, 0) & ""
                 ' The gap is widened for the printed worksheet, so "__" becomes "___".
                 Riga1 = Riga1.Replace("__", "___")

@@ -97,6 +97,7 @@ Friend Class formEsercizioDueGruppi4
         ' words read. The extra row receives the still-empty ParoleTmp entry and stays blank. For
         ' example, 10 lines give 11 rows and a Length of 22.
         ReDim ElencoParole(ConteggioParole, 1)
+        ReDim ListaParoleCompletate(ConteggioParole, 1)
         Dim ParolaTmp As Integer
         ' Length counts both columns, so Length / 2 is the row count. The loop runs once per row,
         ' so every slot gets filled exactly once in shuffled order.

@@ -4,8 +4,8 @@ Friend Class formEsercizioFrasi1
 
     Dim ParolaCorrente As Int32 = 0
     ''' <summary>
-    ''' Indexed by ParolaCorrente, rows 0 to 200. Column 0 holds the completed sentence and column 1
-    ''' holds one "X" per wrong attempt. It is not cleared when the list reloads.
+    ''' Indexed by ParolaCorrente. Column 0 holds the completed sentence and column 1 holds one "X"
+    ''' per wrong attempt. Each load empties it and sizes it to the list.
     ''' </summary>
     Dim ListaParoleCompletate(200, 1) As String
 
@@ -130,6 +130,7 @@ Friend Class formEsercizioFrasi1
         ' This makes rows 0 to p, one more than the p lines read. The shuffle only fills 0 to p-1,
         ' so one row always stays empty, and GeneraEsercizio skips it.
         ReDim ElencoParole(p, 3)
+        ReDim ListaParoleCompletate(p, 1)
 
         For q = 0 To p - 1
 
@@ -469,7 +470,7 @@ Friend Class formEsercizioFrasi1
             End If
 
 
-            For i = 0 To CInt(ElencoParole.Length / 4)
+            For i = 0 To CInt(ElencoParole.Length / 4) - 1
 
                 rigaCorrente = ElencoParole(i, 0) & "  (" & ElencoParole(i, 2) & " - " & ElencoParole(i, 3) & ")"
                 ' Widens the gap on the worksheet so a handwritten answer fits. It becomes 4

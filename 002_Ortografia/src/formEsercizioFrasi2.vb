@@ -6,8 +6,8 @@ Friend Class formEsercizioFrasi2
 
     Private ParolaCorrente As Integer = 0
     ''' <summary>
-    ''' Indexed by ParolaCorrente, rows 0 to 200. Column 0 holds the completed sentence, column 1
-    ''' one "X" per wrong attempt.
+    ''' Indexed by ParolaCorrente, emptied and sized to the list on each load. Column 0 holds the
+    ''' completed sentence, column 1 one "X" per wrong attempt.
     ''' </summary>
     Private ListaParoleCompletate(200, 1) As String
     ''' <summary>
@@ -129,6 +129,7 @@ Friend Class formEsercizioFrasi2
 
         '----------------------------------------------------------------
         ReDim ElencoParole(i, 3)
+        ReDim ListaParoleCompletate(i, 1)
         'ora ho la lista temporanea che contiene le frasi, scelgo gli i elementi a caso
         'e li metto nella lista piena
         For count = 0 To i - 1
@@ -429,7 +430,7 @@ Friend Class formEsercizioFrasi2
             Else
                 LibIvana.clsOO_Testo.InserisciTitolo(QualeEsercizio)
             End If
-            For i = 0 To ElencoParole.Length / 4
+            For i = 0 To ElencoParole.Length / 4 - 1
                 Dim Lista(5) As String
 
                 Lista(0) = ElencoParole(i, 0)

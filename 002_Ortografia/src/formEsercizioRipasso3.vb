@@ -116,6 +116,7 @@ Private Sub mnuEsci_Click(ByVal sender As Object, ByVal e As System.EventArgs) H
         ' ReDim gives TotParole + 1 rows, so one row always stays empty; GeneraEsercizio skips
         ' empty rows. With 3 words, Length is 8 and the loop runs t = 0 to 3.
         ReDim ElencoParole(TotParole, 1)
+        ReDim ListaParoleCompletate(TotParole, 1)
 
         For t As Integer = 0 To ElencoParole.Length / 2 - 1
             ' Shuffle by placing each entry in a random free slot, retrying until the slot found

@@ -105,6 +105,7 @@ Friend Class formEsercizioRipassoDueColonne
         ' ElencoParole gets one row more than the lines read: for 3 lines, i = 3, so 4 rows,
         ' Length 8, and Length / 2 = 4.
         ReDim ElencoParole(i, 1)
+        ReDim ListaParoleCompletate(i, 1)
 
         ' The shuffle puts each row into a random free slot. The last pass copies the unused Arr1
         ' row, so one slot stays empty, and GeneraEsercizio skips it.

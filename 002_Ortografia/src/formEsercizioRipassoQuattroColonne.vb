@@ -7,8 +7,8 @@ Friend Class formEsercizioRipassoQuattroColonne
 
     Dim ParolaCorrente As Integer = 0
     ''' <summary>
-    ''' Rows 0 to 200 are indexed by ParolaCorrente. Column 0 holds the completed word and column 1
-    ''' holds one "X" per wrong attempt.
+    ''' One row per list row, emptied on each load, indexed by ParolaCorrente. Column 0 holds the
+    ''' completed word and column 1 holds one "X" per wrong attempt.
     ''' </summary>
     Dim ListaParoleCompletate(200, 1) As String
 
@@ -110,6 +110,7 @@ Friend Class formEsercizioRipassoQuattroColonne
         ' rows, so Length is 8 and Length / 2 is 4. The extra row gets Nothing and is skipped as
         ' empty by GeneraEsercizio.
         ReDim ElencoParole(IndiceTmp, 1)
+        ReDim ListaParoleCompletate(IndiceTmp, 1)
         Dim I As Integer
         Dim NumeroRandomico As Integer
         For I = 0 To CInt((ElencoParole.Length / 2)) - 1

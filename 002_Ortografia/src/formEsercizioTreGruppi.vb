@@ -3,8 +3,8 @@ Imports System.IO
 Friend Class formEsercizioTreGruppi
     Private ParolaCorrente As Integer = 0
     ''' <summary>
-    ''' Rows 0 to 200, indexed by ParolaCorrente. Column 0 holds the completed sentence and column 1
-    ''' one "X" per wrong attempt.
+    ''' One row per list row, emptied on each load, indexed by ParolaCorrente. Column 0 holds the
+    ''' completed sentence and column 1 one "X" per wrong attempt.
     ''' </summary>
     Private ListaParoleCompletate(200, 1) As String
     Private ElencoParole As String(,)
@@ -99,6 +99,7 @@ Friend Class formEsercizioTreGruppi
         Leggi.Close()
         'copia il numero di word nell'array
         ReDim ElencoParole(ContaDoppie, 1)
+        ReDim ListaParoleCompletate(ContaDoppie, 1)
         'ora genera l'array finale in ordine casuale
         Dim PosizioneArray As Integer
         ' ElencoParole has ContaDoppie + 1 rows, so Length / 2 is the row count. With 5 sentences
