@@ -265,11 +265,11 @@ Public Class CtrlDueLargheSintesiAvanti
         RaiseEvent ClickSulPulsante(1)
     End Sub
 
-    Private Sub Button3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
+    Private Sub ButtonParlaSintesi_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
         RaiseEvent ClickSulPulsante(2)
     End Sub
 
-    Private Sub Button4_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
+    Private Sub ButtonAvanti_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
         RaiseEvent ClickSulPulsante(3)
     End Sub
 #End Region
@@ -338,7 +338,7 @@ Public Class CtrlDueLargheSintesiAvanti
     ''' <summary>
     ''' Releases the keyboard hook so it stops raising events for a disposed control.
     ''' </summary>
-    Private Sub CtrlDueSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlDueLargheSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         MioHookTastiera.Rilascia()
         MioHookTastiera = Nothing
     End Sub

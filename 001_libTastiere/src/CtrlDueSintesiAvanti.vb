@@ -269,11 +269,11 @@ Public Class CtrlDueSintesiAvanti
 
     End Sub
 
-    Private Sub Button3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
+    Private Sub ButtonParlaSintesi_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
         RaiseEvent ClickSulPulsante(2)
 
     End Sub
-    Private Sub Button4_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
+    Private Sub ButtonAvanti_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
         RaiseEvent ClickSulPulsante(3)
 
     End Sub
@@ -364,7 +364,7 @@ Public Class CtrlDueSintesiAvanti
         MioHookTastiera = Nothing
     End Sub
 
-    Private Sub CtrlDueConImmPosSintesiAvanti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CtrlDueSintesiAvanti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 

@@ -315,7 +315,7 @@ Public Class CtrlOttoImmaginiAvanti
         End If
     End Sub
 
-    Private Sub CtrlDueSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub CtrlOttoImmaginiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Disposal is the only place the hook is released.
         MioHookTastiera.Rilascia()
         MioHookTastiera = Nothing

@@ -391,7 +391,7 @@ Public Class CtrlSeiSintesiAvanti
 
 #End Region
 
-    Private Sub CtrlCinqueSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlSeiSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' The hook is released before the field is cleared, since it would otherwise stay attached
         ' with no control to handle its events.
         MioHookTastiera.Rilascia()

@@ -322,7 +322,7 @@ Public Class CtrlSiNoSintesiAvanti
         End If
     End Sub
 
-    Private Sub CtrlDueSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlSiNoSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' Releases the keyboard hook when the control is disposed so its KeyDown and KeyUp stop
         ' reaching this instance.
         MioHookTastiera.Rilascia()

@@ -244,7 +244,7 @@ Public Class CtrlSoloNumeri
             End If
         End If
     End Sub
-    Private Sub CtrlMe_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlSoloNumeri_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Call MioHookTastiera.Rilascia()
         MioHookTastiera = Nothing
 

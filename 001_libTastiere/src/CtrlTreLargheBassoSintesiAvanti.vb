@@ -270,11 +270,11 @@ Public Class CtrlTreLargheBassoSintesiAvanti
         RaiseEvent ClickSulPulsante(2)
     End Sub
 
-    Private Sub Button4_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
+    Private Sub ButtonParlaSintesi_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
         RaiseEvent ClickSulPulsante(3)
     End Sub
 
-    Private Sub Button5_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
+    Private Sub ButtonAvanti_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
         RaiseEvent ClickSulPulsante(4)
     End Sub
 
@@ -347,7 +347,7 @@ Public Class CtrlTreLargheBassoSintesiAvanti
         End If
     End Sub
 
-    Private Sub CtrltreSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlTreLargheBassoSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         MioHookTastiera.Rilascia()
         MioHookTastiera = Nothing
     End Sub

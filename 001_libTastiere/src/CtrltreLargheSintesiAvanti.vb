@@ -284,10 +284,10 @@ Public Class CtrltreLargheSintesiAvanti
     Private Sub Button3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button3.MouseUp
         RaiseEvent ClickSulPulsante(2)
     End Sub
-    Private Sub Button4_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
+    Private Sub ButtonParlaSintesi_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonParlaSintesi.MouseUp
         RaiseEvent ClickSulPulsante(3)
     End Sub
-    Private Sub Button5_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
+    Private Sub ButtonAvanti_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonAvanti.MouseUp
         RaiseEvent ClickSulPulsante(4)
     End Sub
     ''' <summary>
@@ -364,7 +364,7 @@ Public Class CtrltreLargheSintesiAvanti
             End If
         End If
     End Sub
-    Private Sub CtrltreSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrltreLargheSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' The hook is released when the control is disposed, so no key events reach a disposed
         ' control.
         MioHookTastiera.Rilascia()

@@ -383,7 +383,7 @@ Public Class CtrlNumeri
     ''' The hook is released when the control is disposed, so key events no longer reach this
     ''' control.
     ''' </summary>
-    Private Sub CtrlDueSintesiAvanti_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub CtrlNumeri_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         MioHookTastiera.Rilascia()
         MioHookTastiera = Nothing
     End Sub
