@@ -8,10 +8,8 @@ Public Class CtrlOttoImmaginiAvanti
     ''' The index is 0 to 7 for picture buttons, 8 for speak and 9 for next. The event is raised on
     ''' MouseUp whatever the input type.
     ''' </summary>
-    Public Delegate Sub ClickSulPulsanteEventHandler(ByVal PulsantePremuto As Integer)
-    Public Event ClickSulPulsante As ClickSulPulsanteEventHandler
-    Public Delegate Sub PulsanteConfermatoEventHandler(ByVal PulsanteControlloSelezionato As Integer)
-    Public Event PulsanteConfermato As PulsanteConfermatoEventHandler
+    Public Event ClickSulPulsante(ByVal PulsantePremuto As Integer)
+    Public Event PulsanteConfermato(ByVal PulsanteControlloSelezionato As Integer)
 
     Public Enum TipologiaInput
         Mouse = 0
