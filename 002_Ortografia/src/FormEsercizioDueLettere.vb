@@ -317,7 +317,6 @@ GeneraEsercizio:
             ' added, for example "casa   ( XX )". A word never answered correctly prints an empty
             ' line.
             For Contatore As Integer = 0 To ParolaCorrente
-                Dim stringarichiesta As String = ""
 
                 If (ListaParoleCompletate(Contatore, 1) & "").Trim = "" Then
                     clsOO_Testo.ScriviTesto(ListaParoleCompletate(Contatore, 0) & "", 0)

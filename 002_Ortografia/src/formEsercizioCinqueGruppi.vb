@@ -324,11 +324,9 @@ Class formEsercizioCinqueGruppi
 
             Dim c As Integer
 
-            Dim StringaPerIlFile As String
 
             For c = 0 To ParolaCorrente
 
-                StringaPerIlFile = ""
 
                 If (ListaParoleCompletate(c, 1) & "").Trim = "" Then
                     clsOO_Testo.ScriviTesto(ListaParoleCompletate(c, 0) & "", 0)

@@ -403,7 +403,6 @@ Friend Class formEsercizioDueGruppi1
 
             ' Rows 0 up to the current word are printed, including the current one.
             For contaParole As Integer = 0 To ParolaCorrente
-                FraseConErrore = ""
                 ' Appending "" turns Nothing into "" so that Trim can be called.
                 If ((ListaParoleCompletate(contaParole, 1) & "").Trim = "") Then
                     clsOO_Testo.ScriviTesto(ListaParoleCompletate(contaParole, 0) & "", 0)

@@ -319,7 +319,6 @@ LBLGeneraEsercizio:
     Private Sub StampaScheda(SePdf As Boolean)
         Dim StringaTmp As String
         Dim i As Integer
-        Dim rispostaTmp As String
 
         If LibIvana.clsOO_Testo.ControllaPresenzaOpenOffice = False Then
             MsgBox("Non trovo OpenOffice installato su questo computer", MsgBoxStyle.Critical, "Azione annullata")
@@ -345,7 +344,6 @@ LBLGeneraEsercizio:
             ' Includes the current word. Column 0 holds the completed word and column 1 holds one
             ' "X" per wrong try, so two wrong tries print "word   ( XX )".
             For i = 0 To ParolaCorrente
-                rispostaTmp = ""
                 If (("" & ListaParoleCompletate(i, 1)).Trim = "") Then
                     LibIvana.clsOO_Testo.ScriviTesto("" & ListaParoleCompletate(i, 0), 0)
                 Else

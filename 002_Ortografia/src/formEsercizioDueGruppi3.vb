@@ -327,7 +327,6 @@ Inherits System.Windows.Forms.Form
     Private Sub StampaScheda(SePdf As Boolean)
         Dim i As Integer
         Dim Riga1 As String
-        Dim Riga2 As String
         ' Without OpenOffice nothing is created, and the user is told why.
         If LibIvana.clsOO_Testo.ControllaPresenzaOpenOffice = False Then
             MsgBox("Non trovo OpenOffice installato su questo computer", MsgBoxStyle.Critical, "Azione annullata")
@@ -351,7 +350,6 @@ Inherits System.Windows.Forms.Form
             ' Only rows up to the current word are written. A word that was never solved prints as
             ' an empty line.
             For i = 0 To Me.ParolaCorrente
-                Riga2 = ""
                 If (ListaParoleCompletate(i, 1) & "").Trim = "" Then
                     Call LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(i, 0) & "", 0)
                 Else

@@ -306,7 +306,6 @@ TrovaParola:
             ' Prints rows 0 to ParolaCorrente. A row with no "X" shows just the sentence, and one
             ' with errors shows the marks in parentheses.
             For I = 0 To ParolaCorrente
-                Dim TestoRiga As String = ""
                 If ("" & ListaParoleCompletate(I, 1)).Trim = "" Then
                     LibIvana.clsOO_Testo.ScriviTesto(("" & ListaParoleCompletate(I, 0)), 0)
                 Else

@@ -340,7 +340,6 @@ Friend Class formEsercizioFrasi1
 
 
         Dim i As Integer
-        Dim rigaCorrente As String
 
 
         Try
@@ -370,7 +369,6 @@ Friend Class formEsercizioFrasi1
             ' Exports every row up to the current one, including the row still being answered. A
             ' row with mistakes prints as "sentence   ( XX )".
             For i = 0 To ParolaCorrente
-                rigaCorrente = ""
 
                 If CStr(ListaParoleCompletate(i, 1) & "").Trim = "" Then
                     LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(i, 0) & "", 0)

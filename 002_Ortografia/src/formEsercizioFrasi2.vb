@@ -324,7 +324,6 @@ Friend Class formEsercizioFrasi2
         End If
         Dim i As Integer
         Dim TestoDaScrivere As String
-        Dim FraseElettore As String
         Try
             If SePdf Then
                 LibIvana.clsOO_Testo.CreaDocumentoNascosto()
@@ -342,7 +341,6 @@ Friend Class formEsercizioFrasi2
             LibIvana.clsOO_Testo.ScriviTesto("", 0)
             ' Includes the current sentence, even when it has not been answered yet.
             For i = 0 To ParolaCorrente
-                FraseElettore = ""
                 ' String.Concat with "" turns a Nothing cell into "", so Trim does not run on
                 ' Nothing.
                 If String.Concat(ListaParoleCompletate(i, 1), "").Trim = "" Then

@@ -272,10 +272,8 @@ Private Sub mnuEsci_Click(ByVal sender As Object, ByVal e As System.EventArgs) H
 
             clsOO_Testo.ScriviTesto(vbNewLine, 0)
 
-            Dim ParolaTmp As String
             ' The range includes the current word, even if it is not answered yet.
             For t As Integer = 0 To ParolaCorrente
-                ParolaTmp = ""
 
                 If Trim(ListaParoleCompletate(t, 1) & "") = "" Then
                     clsOO_Testo.ScriviTesto(ListaParoleCompletate(t, 0) & "", 0)

@@ -266,10 +266,8 @@ Friend Class formEsercizioRipassoDueColonne
             clsOO_Testo.ScriviTesto("", 0)
 
             Dim I As Integer
-            Dim Stringa As String
 
             For I = 0 To ParolaCorrente
-                Stringa = ""
                 ' A word answered right away prints alone; two wrong tries before the right one
                 ' print as "cane   ( XX )".
                 If (ListaParoleCompletate(I, 1) & "").Trim = "" Then

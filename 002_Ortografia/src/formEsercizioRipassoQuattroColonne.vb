@@ -242,7 +242,6 @@ Friend Class formEsercizioRipassoQuattroColonne
             Exit Sub
         End If
         Dim Riga As String
-        Dim Parziale As String
         Try
             If SePdf Then
                 clsOO_Testo.CreaDocumentoNascosto()
@@ -262,7 +261,6 @@ Friend Class formEsercizioRipassoQuattroColonne
             ' Rows follow the same index as ElencoParole, so a word answered correctly after wrong
             ' attempts prints with its X marks in parentheses.
             For I As Integer = 0 To ParolaCorrente
-                Parziale = ""
                 If (ListaParoleCompletate(I, 1) & "").Trim = "" Then
                     clsOO_Testo.ScriviTesto(ListaParoleCompletate(I, 0) & "", 0)
                 Else

@@ -244,7 +244,6 @@ Friend Class formEsercizioTreGruppi
             ' Exports every row up to and including the current sentence. Rows without an "X"
             ' print plain.
             For I = 0 To ParolaCorrente
-                Dim Errore As String = ""
                 If (ListaParoleCompletate(I, 1) & "").Trim = "" Then
                     LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(I, 0) & "", 0)
                 Else
