@@ -23,7 +23,7 @@ Class FormMenuAccento
         System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Ortografia.pdf")
     End Sub
 
-    Private Sub FormMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMenuAccento_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Call ImpostaForm(Me)
     End Sub
 

@@ -16,7 +16,7 @@ Friend Class FormMenuApostrofo
         Process.Start(My.Application.Info.DirectoryPath & "\Ortografia.pdf")
     End Sub
 
-    Private Sub FormMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMenuApostrofo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ImpostaForm(Me)
     End Sub
 
@@ -54,7 +54,7 @@ Friend Class FormMenuApostrofo
         Me.Close()
     End Sub
 
-    Private Sub FormMenuSuoniSimili_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FormMenuApostrofo_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' The size comes from Button1's designer font: 18.0 points becomes 18.
         FontDaUtilizzare = CreaFont(CInt(Button1.Font.Size))
         Try

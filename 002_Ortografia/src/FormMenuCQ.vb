@@ -19,7 +19,7 @@ Friend Class FormMenuCQ
         System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Ortografia.pdf")
     End Sub
 
-	Private Sub FormMenu_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+	Private Sub FormMenuCQ_Load(sender As Object, e As System.EventArgs) Handles Me.Load
 		Call ModuloBase.ImpostaForm(Me)
 	End Sub
 
@@ -84,7 +84,7 @@ Friend Class FormMenuCQ
 		Call Me.Close()
 	End Sub
 
-	Private Sub FormMenuSuoniSimili_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
+	Private Sub FormMenuCQ_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
 		' Every button gets one shared font sized from Button1, so Button1's size decides all of
 		' them. CInt rounds to whole points, with halves going to the even number: 18.0 gives 18,
 		' 22.5 gives 22.

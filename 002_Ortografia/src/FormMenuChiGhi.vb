@@ -16,7 +16,7 @@ Friend Class FormMenuChiGhi
         System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Ortografia.pdf")
     End Sub
 
-    Private Sub FormMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMenuChiGhi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ImpostaForm(Me)
     End Sub
 

@@ -14,7 +14,7 @@ Friend Class FormMenuDoppie
         Me.Close()
     End Sub
 
-    Private Sub FormMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMenuDoppie_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ImpostaForm(Me)
     End Sub
 

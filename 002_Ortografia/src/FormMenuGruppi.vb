@@ -15,7 +15,7 @@ Class FormMenuGruppi
 
     End Sub
 
-    Private Sub FormMenu_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMenuGruppi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ImpostaForm(Me)
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click

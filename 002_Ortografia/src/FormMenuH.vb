@@ -20,7 +20,7 @@ Friend Class FormMenuH
     '----------------------------------------------------------------------------+
     '                 Carica                                                     |
     '----------------------------------------------------------------------------+
-    Private Sub FormMenu_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FormMenuH_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         '------------------------------------------------------------------------+
         '                 allinea lo schermo                                     |
         '------------------------------------------------------------------------+
@@ -108,7 +108,7 @@ Friend Class FormMenuH
     ''' Runs each time the form is shown, replacing the designer fonts and recording "UsoH" in
     ''' QualeMenu.
     ''' </summary>
-    Private Sub FormMenuSuoniSimili_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub FormMenuH_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Dim ctr As Control
         ' The shared font takes its size from Button1, so changing Button1's size changes every
         ' button, the back button included.

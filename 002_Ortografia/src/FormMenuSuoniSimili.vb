@@ -19,7 +19,7 @@ Friend Class FormMenuSuoniSimili
         System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Ortografia.pdf")
     End Sub
 
-    Private Sub FormMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormMenuSuoniSimili_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ImpostaForm(Me)
     End Sub
 

@@ -78,12 +78,12 @@ Friend Class formEsercizioDueGruppi2
         Dim arr(1000, 1)
         Dim RigaSplittata() As String
         a = 0
-        Dim CorsiiiFileStream As New FileStream(My.Application.Info.DirectoryPath & "\testi\due gruppi\" & NomeFileTmp & ".txt", FileMode.Open, FileAccess.Read)
-        Dim CorsiiiReader As New StreamReader(CorsiiiFileStream)
-        CorsiiiReader.BaseStream.Seek(0, SeekOrigin.Begin)
+        Dim MioFileStream As New FileStream(My.Application.Info.DirectoryPath & "\testi\due gruppi\" & NomeFileTmp & ".txt", FileMode.Open, FileAccess.Read)
+        Dim MioReader As New StreamReader(MioFileStream)
+        MioReader.BaseStream.Seek(0, SeekOrigin.Begin)
         Dim Riga As String
-        Do While CorsiiiReader.Peek() > -1
-            Riga = CorsiiiReader.ReadLine()
+        Do While MioReader.Peek() > -1
+            Riga = MioReader.ReadLine()
             If Riga.Trim > "" Then
                 RigaSplittata = Riga.Split("#")
                 arr(a, 0) = RigaSplittata(1)
@@ -91,7 +91,7 @@ Friend Class formEsercizioDueGruppi2
                 a += 1
             End If
         Loop
-        CorsiiiReader.Close()
+        MioReader.Close()
         ' ReDim gives a+1 rows, so one row always stays empty, and GeneraEsercizio skips empty
         ' rows. For example, 3 lines give a=3 and 4 rows, so Length=8 and Length/2=4.
         ReDim ElencoParole(a, 1)

@@ -78,10 +78,10 @@ Friend Class formEsercizioTreGruppi
         ' Starts at -1 so the first increment in GeneraEsercizio lands on row 0.
         ParolaCorrente = -1
         ' Holds at most 1001 non-blank lines.
-        Dim TempDoppie(1000, 1)
-        Dim ContaDoppie As Integer = 0
-        Dim MioAddm1 As New FileStream(My.Application.Info.DirectoryPath + "\testi\due gruppi\" + NomeFileTmp + ".txt", FileMode.Open, FileAccess.Read)
-        Dim Leggi As New StreamReader(MioAddm1)
+        Dim ParoleTmp(1000, 1)
+        Dim ContaParole As Integer = 0
+        Dim MioFileStream As New FileStream(My.Application.Info.DirectoryPath + "\testi\due gruppi\" + NomeFileTmp + ".txt", FileMode.Open, FileAccess.Read)
+        Dim Leggi As New StreamReader(MioFileStream)
         Leggi.BaseStream.Seek(0, SeekOrigin.Begin)
         Dim StringaLetta As String
         Do While Leggi.Peek() > -1
@@ -91,19 +91,19 @@ Friend Class formEsercizioTreGruppi
                 ' and field 2 is the right article. Field 0 is ignored, and a line with fewer than
                 ' three fields throws.
                 Dim Caratteri() As String = StringaLetta.Split("#"c)
-                TempDoppie(ContaDoppie, 0) = Caratteri(1)
-                TempDoppie(ContaDoppie, 1) = Caratteri(2)
-                ContaDoppie += 1
+                ParoleTmp(ContaParole, 0) = Caratteri(1)
+                ParoleTmp(ContaParole, 1) = Caratteri(2)
+                ContaParole += 1
             End If
         Loop
         Leggi.Close()
         'copia il numero di word nell'array
-        ReDim ElencoParole(ContaDoppie, 1)
-        ReDim ListaParoleCompletate(ContaDoppie, 1)
+        ReDim ElencoParole(ContaParole, 1)
+        ReDim ListaParoleCompletate(ContaParole, 1)
         'ora genera l'array finale in ordine casuale
         Dim PosizioneArray As Integer
-        ' ElencoParole has ContaDoppie + 1 rows, so Length / 2 is the row count. With 5 sentences
-        ' read it has 6 rows and this loop runs 0 to 5. The last pass copies an unused TempDoppie
+        ' ElencoParole has ContaParole + 1 rows, so Length / 2 is the row count. With 5 sentences
+        ' read it has 6 rows and this loop runs 0 to 5. The last pass copies an unused ParoleTmp
         ' row, so one row stays empty and GeneraEsercizio skips it.
         For I As Integer = 0 To ElencoParole.Length / 2 - 1
             'trova una posizione libera
@@ -113,8 +113,8 @@ Friend Class formEsercizioTreGruppi
             Do While ElencoParole(PosizioneArray, 0) <> ""
                 PosizioneArray = MioRandom.Next(ElencoParole.Length / 2)
             Loop
-            ElencoParole(PosizioneArray, 0) = CStr(TempDoppie(I, 0))
-            ElencoParole(PosizioneArray, 1) = CStr(TempDoppie(I, 1))
+            ElencoParole(PosizioneArray, 0) = CStr(ParoleTmp(I, 0))
+            ElencoParole(PosizioneArray, 1) = CStr(ParoleTmp(I, 1))
             ' The three button texts come from Carattere1 to Carattere3, so a caller must set them
             ' before calling CompletaCaricamento.
             CtrltreSintesiAvanti1.Testo1 = Carattere1.ToLower()
@@ -351,7 +351,7 @@ Friend Class formEsercizioTreGruppi
     ''' Indices 0 to 2 are the three articles, 3 repeats the sentence aloud and 4 moves to the next
     ''' one.
     ''' </summary>
-    Private Sub CtrlDueSintesiAvanti1_ClickSulPulsante(ByVal PulsantePremuto As Integer) Handles CtrltreSintesiAvanti1.ClickSulPulsante
+    Private Sub CtrltreSintesiAvanti1_ClickSulPulsante(ByVal PulsantePremuto As Integer) Handles CtrltreSintesiAvanti1.ClickSulPulsante
         Select Case PulsantePremuto
             Case 0
                 Premuto0()
