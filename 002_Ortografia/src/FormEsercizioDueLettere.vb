@@ -20,8 +20,7 @@ Friend Class formEsercizioDueLettere
 
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim Colori1 As clsColoriForm.QualiColori = clsColoriForm.QualiColori.VerdeChiaro
-        clsColoriForm.SfumaFormOrizzontale(Colori1, Me, e.Graphics)
+        clsColoriForm.SfumaFormOrizzontale(clsColoriForm.QualiColori.VerdeChiaro, Me, e.Graphics)
     End Sub
 
     Private Sub mnuEsci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEsci.Click

@@ -2,11 +2,8 @@ Friend Class FormMenuCQ
     Inherits System.Windows.Forms.Form
 
     Protected Overloads Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-        Dim g As Drawing.Graphics
-
-        g = e.Graphics
         ' MyBase.OnPaint is not called, so Paint event handlers on this form are not raised.
-        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.Rosa, Me, g)
+        LibIvana.clsColoriForm.SfumaFormOrizzontale(LibIvana.clsColoriForm.QualiColori.Rosa, Me, e.Graphics)
     End Sub
 
     Private Sub mnuOpzioni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

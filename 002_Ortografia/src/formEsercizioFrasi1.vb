@@ -92,7 +92,7 @@ Friend Class formEsercizioFrasi1
         ParolaCorrente = -1
 
 
-        Dim p, q As Integer
+        Dim p As Integer
         ' Holds at most 1001 non-blank lines of the file.
         Dim elencoTmp(1000, 3) As Object
         Dim rigaElenco As String
@@ -370,7 +370,7 @@ Friend Class formEsercizioFrasi1
             ' row with mistakes prints as "sentence   ( XX )".
             For i = 0 To ParolaCorrente
 
-                If CStr(ListaParoleCompletate(i, 1) & "").Trim = "" Then
+                If (ListaParoleCompletate(i, 1) & "").Trim = "" Then
                     LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(i, 0) & "", 0)
                 Else
                     LibIvana.clsOO_Testo.ScriviTesto(ListaParoleCompletate(i, 0) & "   ( " & ListaParoleCompletate(i, 1) & " )", 0)
